@@ -129,6 +129,10 @@ Partial Public Class frmAddressNew
             Me.Close()
         End If
     End Sub
+    Private Sub frmAddressNew_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles Me.Closing
+        If mstrState <> "" Then e.Cancel = KeepOpenForChanges(AddressOf SaveRecord)
+        If Not e.Cancel Then SaveWindowSettings()
+    End Sub
     ''' <summary>
     ''' Runs on close and uses the main form instance, so FormMainInstance must still be set at this
     ''' point.

@@ -119,6 +119,11 @@ Partial Public Class frmAddressNew
                     strSQL = strSQL & "', " & CInt(Mid(frmMainForm.ButtonBar1.SelectedItem.Key, 5)) & ");"
                     objTempCommand = New OleDbCommand(strSQL, conTemp)
                     objTempCommand.ExecuteNonQuery()
+                    ' The extra fields and the log are kept under the new row's id, and a later save
+                    ' updates that row. The main grid is reloaded to show it.
+                    lngRecordID = LastMeID("Addresses", conTemp)
+                    blnNewRecord = False
+                    frmMainForm.OwnButtonBarItemClickEventHandler(frmMainForm.ButtonBar1.SelectedItem, False)
                 End If
 
                 ' Runs only after the main row has been written. Because it handles its own

@@ -133,6 +133,14 @@ Partial Public Class frmAddressNew
 
     End Sub
 
+    Private Sub mnuCMEdit_SelectAll_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuCMEdit_SelectAll.Click
+        txtNotes.SelectAll()
+    End Sub
+
+    Private Sub mnuCMEdit_Delete_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuCMEdit_Delete.Click
+        txtNotes.SelectedText = ""
+    End Sub
+
     Private Sub mnuCMTbars_Formatting_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuCMTbars_Formatting.Click
         ' Is the Formatting Bar Visible
         If tbarFormatting.Visible = True Then

@@ -149,6 +149,63 @@ Public Class frmDeleteBookNew
 
 	End Sub
 
+	Private Sub DeleteAddressBook()
+		DeleteBook(cboAddBook, "Addresses", "ADD", "address book")
+	End Sub
+
+	Private Sub DeleteNotebook()
+		DeleteBook(cboNotebook, "References", "NOT", "notebook")
+	End Sub
+
+	''' <summary>
+	''' Deletes the book chosen in the combo, with its records and extra-field definitions, and
+	''' removes its item from the main window's button bar.
+	''' </summary>
+	Private Sub DeleteBook(ByVal cboBook As ComboBox, ByVal strTable As String, ByVal strPrefix As String, ByVal strKind As String)
+		Dim conData As New OleDbConnection(gstrConString)
+		Dim cmdData As OleDbCommand
+		Dim strIDs As String = Trim(Strings.Right(cboBook.Text, 20))
+		Dim strGroupID As String = Strings.Left(strIDs, InStr(strIDs, "X") - 1)
+		Dim intMeID As Integer = CInt(Mid(strIDs, InStr(strIDs, "X") + 1))
+		Dim strSQL As String
+		Dim grpBook As Janus.Windows.ButtonBar.ButtonBarGroup
+
+		If MsgBox("Are you sure you want to permanently delete the " & strKind & " '" & Trim(Strings.Left(cboBook.Text, Len(cboBook.Text) - 20)) & "' and everything in it?", _
+		  MsgBoxStyle.YesNo + MsgBoxStyle.Exclamation + MsgBoxStyle.DefaultButton2) = MsgBoxResult.No Then Exit Sub
+
+		Try
+			conData.Open()
+			For Each strSQL In New String() {"DELETE * FROM [" & strTable & "] WHERE [IntGroupID] = ?", _
+			  "DELETE * FROM [ExtraFieldMetaData] WHERE [IntGroupItemID] = ?", _
+			  "DELETE * FROM [IntGroupItem] WHERE [MeID] = ?"}
+				cmdData = New OleDbCommand(strSQL, conData)
+				cmdData.Parameters.AddWithValue("MeID", intMeID)
+				cmdData.ExecuteNonQuery()
+				cmdData.Dispose()
+			Next
+
+			grpBook = frmMainForm.ButtonBar1.Groups(strPrefix & "GRP" & strGroupID)
+			grpBook.Items.Remove(grpBook.Items(strPrefix & "-" & intMeID))
+			' The grid must not go on showing the deleted book: the first book of its group opens.
+			If Trim(frmMainForm.lblCaption.Tag) = strPrefix & "-" & intMeID And grpBook.Items.Count > 0 Then
+				frmMainForm.ButtonBar1.SelectedItem = grpBook.Items(0)
+				frmMainForm.OwnButtonBarItemClickEventHandler(grpBook.Items(0), True)
+			End If
+
+			cboBook.Items.Remove(cboBook.SelectedItem)
+			If cboBook.Items.Count > 0 Then
+				cboBook.SelectedIndex = 0
+			Else
+				cmdDelete.Enabled = False
+			End If
+		Catch ex As Exception
+			HandleException(ex, True)
+		Finally
+			If conData.State = ConnectionState.Open Then conData.Close()
+			conData.Dispose()
+		End Try
+	End Sub
+
 	Private Sub btnHelp_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnHelp.Click
 		' The topic text must match a keyword in the help file's index.
 		Call System.Windows.Forms.Help.ShowHelp(Me, gstrPath & HelpProvider1.HelpNamespace, HelpNavigator.KeywordIndex, _

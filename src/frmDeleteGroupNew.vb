@@ -100,6 +100,55 @@ Public Class frmDeleteGroupNew
         End If
     End Sub
 
+    ''' <summary>
+    ''' Deletes the group chosen on the open tab. A group that still holds books is kept, so no book
+    ''' is lost with it.
+    ''' </summary>
+    Private Sub cmdDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdDelete.Click
+        Dim cboGroup As ComboBox = cboAddGroup
+        Dim strKey As String = "ADDGRP"
+        Dim intMeID As Integer
+        Dim strName As String
+        Dim conData As New OleDb.OleDbConnection(gstrConString)
+        Dim cmdData As OleDb.OleDbCommand
+
+        If TabControl1.SelectedTab Is tabNoteGroup Then
+            cboGroup = cboNotesGroup
+            strKey = "NOTGRP"
+        End If
+        If cboGroup.SelectedIndex < 0 Then Exit Sub
+        intMeID = CInt(Trim(Strings.Right(cboGroup.Text, 20)))
+        strName = Trim(Strings.Left(cboGroup.Text, Len(cboGroup.Text) - 20))
+
+        Try
+            If frmMainForm.ButtonBar1.Groups(strKey & intMeID).Items.Count > 0 Then
+                MsgBox("The group '" & strName & "' still holds books. Please delete them or move them to another group first.", MsgBoxStyle.Information)
+                Exit Sub
+            End If
+            If MsgBox("Are you sure you want to delete the group '" & strName & "'?", _
+              MsgBoxStyle.YesNo + MsgBoxStyle.Exclamation + MsgBoxStyle.DefaultButton2) = MsgBoxResult.No Then Exit Sub
+
+            conData.Open()
+            cmdData = New OleDb.OleDbCommand("DELETE * FROM [IntGroup] WHERE [MeID] = ?", conData)
+            cmdData.Parameters.AddWithValue("MeID", intMeID)
+            cmdData.ExecuteNonQuery()
+            cmdData.Dispose()
+
+            frmMainForm.ButtonBar1.Groups.Remove(frmMainForm.ButtonBar1.Groups(strKey & intMeID))
+            cboGroup.Items.Remove(cboGroup.SelectedItem)
+            If cboGroup.Items.Count > 0 Then
+                cboGroup.SelectedIndex = 0
+            Else
+                cmdDelete.Enabled = False
+            End If
+        Catch ex As Exception
+            HandleException(ex, True)
+        Finally
+            If conData.State = ConnectionState.Open Then conData.Close()
+            conData.Dispose()
+        End Try
+    End Sub
+
     Private Sub btnHelp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnHelp.Click
         ' The help file is looked up under gstrPath and opened at the keyword index for deleting
         ' groups.

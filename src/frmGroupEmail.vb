@@ -129,6 +129,16 @@ Partial Public Class frmGroupEmail
             Cursor = Cursors.Default
         End Try
     End Sub
+    Private Sub frmGroupEmail_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs)
+        ' Changed membership is offered for saving before the form closes.
+        If mblnChanged Then
+            e.Cancel = KeepOpenForChanges(Function()
+                                              btnSave_Click(btnSave, New System.EventArgs)
+                                              Return Not mblnChanged
+                                          End Function)
+        End If
+    End Sub
+
     Private Sub btnSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSave.Click
         Dim cmdMyCommand As OleDbCommand
         Dim cnnConnection As New System.Data.OleDb.OleDbConnection(gstrConString)

@@ -394,6 +394,11 @@ Public Class frmLog
         End Try
     End Sub
 
+    Private Sub frmLog_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs)
+        ' Save and Close has already saved; any other way out offers to save unsaved edits.
+        If mstrState <> "" Then e.Cancel = KeepOpenForChanges(AddressOf SaveRecord)
+    End Sub
+
     Private Function SaveRecord() As Boolean
         Dim cmdData As OleDbCommand
         Dim conData As New OleDbConnection(gstrConString)

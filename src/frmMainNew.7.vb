@@ -27,7 +27,7 @@ Partial Public Class frmMainNew
             Dim strNow As Object
             ' Built as month/day/year text to match what LikelyDate and DateRight read from Extra
             ' and Extra1.
-            strNow = CStr(Month(Today)) & "/" & CStr(Day(Today)) & "/" & CStr(Year(Today))
+            strNow = CStr(Month(Today)) & "/" & CStr(DateAndTime.Day(Today)) & "/" & CStr(Year(Today))
 
             Dim FirstDate As Object
             Dim SecondDate As Object

@@ -133,6 +133,10 @@ Partial Public Class frmNotesNew
         End If
     End Sub
 
+    Private Sub frmNotesNew_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles Me.Closing
+        If mstrState <> "" Then e.Cancel = KeepOpenForChanges(AddressOf SaveRecord)
+    End Sub
+
     Private Sub frmNotesNew_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Closed
 
         SaveWindowSettings()

@@ -39,7 +39,7 @@ Partial Public Class frmNotesNew
             ' Jet date literals are read month first whatever the locale, so month 4, day 3 of
             ' year Y becomes #4/3/Y#; building it as day/month would swap the day and month.
             strPrettyDateString = "#" & Month(dtmTheDate) & "/" & _
-                    Day(dtmTheDate) & _
+                    DateAndTime.Day(dtmTheDate) & _
                     "/" & Year(dtmTheDate) & "#"
             'Omit the webaddress if the user hasn't changed it.
             strWebAddress = IIf(Trim(txtWeb.Text) = "http://", "", txtWeb.Text)
@@ -110,6 +110,11 @@ Partial Public Class frmNotesNew
 
                 dbCommand = New OleDbCommand(strSQL, dbConnection)
                 dbCommand.ExecuteNonQuery()
+                ' The extra fields and the log are kept under the new row's id, and a later save
+                ' updates that row. The main grid is reloaded to show it.
+                lngRecordID = LastMeID("References", dbConnection)
+                blnNewRecord = False
+                frmMainForm.OwnButtonBarItemClickEventHandler(frmMainForm.ButtonBar1.SelectedItem, False)
             End If
 
             ' SaveExtraFieldData reports its own errors and does not return a result, so a failure

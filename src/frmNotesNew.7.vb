@@ -196,6 +196,20 @@ Partial Public Class frmNotesNew
         OwnRTFUndo(txtNotes)
     End Sub
 
+    Private Sub mnuCMEdit_SelectAll_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuCMEdit_SelectAll.Click
+        txtNotes.SelectAll()
+    End Sub
+
+    Private Sub mnuCMEdit_Delete_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuCMEdit_Delete.Click
+        txtNotes.SelectedText = ""
+    End Sub
+
+    Private Sub mnuCMUp_CopyAddress_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuCMUp_CopyAddress.Click
+        ' As the contact window copies its postal address, a note copies its title and fields, a
+        ' line each.
+        Clipboard.SetDataObject(Trim(txtTitle.Text) & vbCrLf & Trim(txtAuthor.Text) & vbCrLf & Trim(txtISBN.Text) & vbCrLf & Trim(txtPub.Text) & vbCrLf & Trim(txtEdNo.Text))
+    End Sub
+
     Private Sub OwnCutToClipboard()
         Dim strControl As String
 

@@ -191,6 +191,10 @@ Public Class frmPrintNew
                 mstrSQLString = "SELECT * " & _
                            "FROM [References] WHERE [References].[IntGroupID] = " & _
                            CInt(Mid(frmMainForm.ButtonBar1.SelectedItem.Key, 5)) & " ORDER BY [References].[Title] ASC"
+            ElseIf optPrint_2.Checked = True Then
+                ' Option 2 prints every note of every notebook.
+                mstrSQLString = "SELECT * " & _
+                           "FROM [References] ORDER BY [References].[Title] ASC"
             End If
 
             adoList = New OleDbDataAdapter(mstrSQLString, gstrConString)
@@ -318,6 +322,10 @@ Public Class frmPrintNew
                 mstrSQLString = "SELECT * " & _
                            "FROM [Addresses] WHERE [Addresses].[IntGroupID] = " & _
                            CInt(Mid(frmMainForm.ButtonBar1.SelectedItem.Key, 5)) & " ORDER BY [Addresses].[Name] ASC"
+            ElseIf optPrint_2.Checked = True Then
+                ' Option 2 prints every contact of every address book.
+                mstrSQLString = "SELECT * " & _
+                           "FROM [Addresses] ORDER BY [Addresses].[Name] ASC"
             End If
 
             adoList = New OleDbDataAdapter(mstrSQLString, gstrConString)

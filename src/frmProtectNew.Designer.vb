@@ -62,9 +62,9 @@ Partial Class frmProtectNew
         Me.Frame1.Controls.Add(Me.btnHelp)
         Me.Frame1.Controls.Add(Me.cmdProtect)
         Me.HelpProvider1.SetHelpString(Me.Frame1, "")
-        Me.HelpProvider1.SetHelpStringInfo(Me.Frame1, "")
-        Me.HelpProvider1.SetHelpStringKeyword(Me.Frame1, "")
-        Me.HelpProvider1.SetHelpStringNavigator(Me.Frame1, System.Windows.Forms.HelpNavigator.AssociateIndex)
+        Me.HelpProvider1.SetHelpString(Me.Frame1, "")
+        Me.HelpProvider1.SetHelpKeyword(Me.Frame1, "")
+        Me.HelpProvider1.SetHelpNavigator(Me.Frame1, System.Windows.Forms.HelpNavigator.AssociateIndex)
         Me.Frame1.Location = New System.Drawing.Point(8, 16)
         Me.Frame1.Name = "Frame1"
         Me.HelpProvider1.SetShowHelp(Me.Frame1, True)
@@ -80,9 +80,9 @@ Partial Class frmProtectNew
         Me.Image1.Enabled = False
         Me.Image1.Image = CType(resources.GetObject("Image1.Image"), System.Drawing.Image)
         Me.HelpProvider1.SetHelpString(Me.Image1, "")
-        Me.HelpProvider1.SetHelpStringInfo(Me.Image1, "")
-        Me.HelpProvider1.SetHelpStringKeyword(Me.Image1, "")
-        Me.HelpProvider1.SetHelpStringNavigator(Me.Image1, System.Windows.Forms.HelpNavigator.AssociateIndex)
+        Me.HelpProvider1.SetHelpString(Me.Image1, "")
+        Me.HelpProvider1.SetHelpKeyword(Me.Image1, "")
+        Me.HelpProvider1.SetHelpNavigator(Me.Image1, System.Windows.Forms.HelpNavigator.AssociateIndex)
         Me.Image1.Location = New System.Drawing.Point(16, 16)
         Me.Image1.Name = "Image1"
         Me.HelpProvider1.SetShowHelp(Me.Image1, True)
@@ -97,9 +97,9 @@ Partial Class frmProtectNew
         Me.cmdCancel.DialogResult = System.Windows.Forms.DialogResult.Cancel
         Me.cmdCancel.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.HelpProvider1.SetHelpString(Me.cmdCancel, "")
-        Me.HelpProvider1.SetHelpStringInfo(Me.cmdCancel, "")
-        Me.HelpProvider1.SetHelpStringKeyword(Me.cmdCancel, "")
-        Me.HelpProvider1.SetHelpStringNavigator(Me.cmdCancel, System.Windows.Forms.HelpNavigator.AssociateIndex)
+        Me.HelpProvider1.SetHelpString(Me.cmdCancel, "")
+        Me.HelpProvider1.SetHelpKeyword(Me.cmdCancel, "")
+        Me.HelpProvider1.SetHelpNavigator(Me.cmdCancel, System.Windows.Forms.HelpNavigator.AssociateIndex)
         Me.cmdCancel.Location = New System.Drawing.Point(200, 264)
         Me.cmdCancel.Name = "cmdCancel"
         Me.HelpProvider1.SetShowHelp(Me.cmdCancel, True)
@@ -114,9 +114,9 @@ Partial Class frmProtectNew
         Me.txtPassword.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.txtPassword.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.HelpProvider1.SetHelpString(Me.txtPassword, "")
-        Me.HelpProvider1.SetHelpStringInfo(Me.txtPassword, "")
-        Me.HelpProvider1.SetHelpStringKeyword(Me.txtPassword, "")
-        Me.HelpProvider1.SetHelpStringNavigator(Me.txtPassword, System.Windows.Forms.HelpNavigator.AssociateIndex)
+        Me.HelpProvider1.SetHelpString(Me.txtPassword, "")
+        Me.HelpProvider1.SetHelpKeyword(Me.txtPassword, "")
+        Me.HelpProvider1.SetHelpNavigator(Me.txtPassword, System.Windows.Forms.HelpNavigator.AssociateIndex)
         Me.txtPassword.Location = New System.Drawing.Point(16, 216)
         Me.txtPassword.Name = "txtPassword"
         Me.HelpProvider1.SetShowHelp(Me.txtPassword, True)
@@ -127,9 +127,9 @@ Partial Class frmProtectNew
         '
         Me.Label1.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.HelpProvider1.SetHelpString(Me.Label1, "")
-        Me.HelpProvider1.SetHelpStringInfo(Me.Label1, "")
-        Me.HelpProvider1.SetHelpStringKeyword(Me.Label1, "")
-        Me.HelpProvider1.SetHelpStringNavigator(Me.Label1, System.Windows.Forms.HelpNavigator.AssociateIndex)
+        Me.HelpProvider1.SetHelpString(Me.Label1, "")
+        Me.HelpProvider1.SetHelpKeyword(Me.Label1, "")
+        Me.HelpProvider1.SetHelpNavigator(Me.Label1, System.Windows.Forms.HelpNavigator.AssociateIndex)
         Me.Label1.Location = New System.Drawing.Point(16, 200)
         Me.Label1.Name = "Label1"
         Me.HelpProvider1.SetShowHelp(Me.Label1, True)
@@ -143,9 +143,9 @@ Partial Class frmProtectNew
         Me.lblStatus.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, CType((System.Drawing.FontStyle.Regular Or System.Drawing.FontStyle.Underline), System.Drawing.FontStyle), System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.lblStatus.ForeColor = System.Drawing.SystemColors.Highlight
         Me.HelpProvider1.SetHelpString(Me.lblStatus, "")
-        Me.HelpProvider1.SetHelpStringInfo(Me.lblStatus, "")
-        Me.HelpProvider1.SetHelpStringKeyword(Me.lblStatus, "")
-        Me.HelpProvider1.SetHelpStringNavigator(Me.lblStatus, System.Windows.Forms.HelpNavigator.AssociateIndex)
+        Me.HelpProvider1.SetHelpString(Me.lblStatus, "")
+        Me.HelpProvider1.SetHelpKeyword(Me.lblStatus, "")
+        Me.HelpProvider1.SetHelpNavigator(Me.lblStatus, System.Windows.Forms.HelpNavigator.AssociateIndex)
         Me.lblStatus.Location = New System.Drawing.Point(16, 168)
         Me.lblStatus.Name = "lblStatus"
         Me.HelpProvider1.SetShowHelp(Me.lblStatus, True)
@@ -157,9 +157,9 @@ Partial Class frmProtectNew
         Me.btnHelp.Cursor = System.Windows.Forms.Cursors.Default
         Me.btnHelp.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.HelpProvider1.SetHelpString(Me.btnHelp, "")
-        Me.HelpProvider1.SetHelpStringInfo(Me.btnHelp, "")
-        Me.HelpProvider1.SetHelpStringKeyword(Me.btnHelp, "")
-        Me.HelpProvider1.SetHelpStringNavigator(Me.btnHelp, System.Windows.Forms.HelpNavigator.AssociateIndex)
+        Me.HelpProvider1.SetHelpString(Me.btnHelp, "")
+        Me.HelpProvider1.SetHelpKeyword(Me.btnHelp, "")
+        Me.HelpProvider1.SetHelpNavigator(Me.btnHelp, System.Windows.Forms.HelpNavigator.AssociateIndex)
         Me.btnHelp.Location = New System.Drawing.Point(248, 264)
         Me.btnHelp.Name = "btnHelp"
         Me.HelpProvider1.SetShowHelp(Me.btnHelp, True)
@@ -172,9 +172,9 @@ Partial Class frmProtectNew
         Me.cmdProtect.Cursor = System.Windows.Forms.Cursors.Default
         Me.cmdProtect.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.HelpProvider1.SetHelpString(Me.cmdProtect, "")
-        Me.HelpProvider1.SetHelpStringInfo(Me.cmdProtect, "")
-        Me.HelpProvider1.SetHelpStringKeyword(Me.cmdProtect, "")
-        Me.HelpProvider1.SetHelpStringNavigator(Me.cmdProtect, System.Windows.Forms.HelpNavigator.AssociateIndex)
+        Me.HelpProvider1.SetHelpString(Me.cmdProtect, "")
+        Me.HelpProvider1.SetHelpKeyword(Me.cmdProtect, "")
+        Me.HelpProvider1.SetHelpNavigator(Me.cmdProtect, System.Windows.Forms.HelpNavigator.AssociateIndex)
         Me.cmdProtect.Location = New System.Drawing.Point(152, 264)
         Me.cmdProtect.Name = "cmdProtect"
         Me.HelpProvider1.SetShowHelp(Me.cmdProtect, True)
@@ -187,9 +187,9 @@ Partial Class frmProtectNew
         Me.Option1_0.Cursor = System.Windows.Forms.Cursors.Default
         Me.Option1_0.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.HelpProvider1.SetHelpString(Me.Option1_0, "")
-        Me.HelpProvider1.SetHelpStringInfo(Me.Option1_0, "")
-        Me.HelpProvider1.SetHelpStringKeyword(Me.Option1_0, "")
-        Me.HelpProvider1.SetHelpStringNavigator(Me.Option1_0, System.Windows.Forms.HelpNavigator.AssociateIndex)
+        Me.HelpProvider1.SetHelpString(Me.Option1_0, "")
+        Me.HelpProvider1.SetHelpKeyword(Me.Option1_0, "")
+        Me.HelpProvider1.SetHelpNavigator(Me.Option1_0, System.Windows.Forms.HelpNavigator.AssociateIndex)
         Me.Option1_0.Location = New System.Drawing.Point(16, 16)
         Me.Option1_0.Name = "Option1_0"
         Me.HelpProvider1.SetShowHelp(Me.Option1_0, True)
@@ -202,9 +202,9 @@ Partial Class frmProtectNew
         Me.Option1_1.Cursor = System.Windows.Forms.Cursors.Default
         Me.Option1_1.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.HelpProvider1.SetHelpString(Me.Option1_1, "")
-        Me.HelpProvider1.SetHelpStringInfo(Me.Option1_1, "")
-        Me.HelpProvider1.SetHelpStringKeyword(Me.Option1_1, "")
-        Me.HelpProvider1.SetHelpStringNavigator(Me.Option1_1, System.Windows.Forms.HelpNavigator.AssociateIndex)
+        Me.HelpProvider1.SetHelpString(Me.Option1_1, "")
+        Me.HelpProvider1.SetHelpKeyword(Me.Option1_1, "")
+        Me.HelpProvider1.SetHelpNavigator(Me.Option1_1, System.Windows.Forms.HelpNavigator.AssociateIndex)
         Me.Option1_1.Location = New System.Drawing.Point(16, 80)
         Me.Option1_1.Name = "Option1_1"
         Me.HelpProvider1.SetShowHelp(Me.Option1_1, True)
@@ -229,9 +229,9 @@ Partial Class frmProtectNew
         Me.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedSingle
         Me.HelpProvider1.SetHelpString(Me, "")
-        Me.HelpProvider1.SetHelpStringInfo(Me, "")
-        Me.HelpProvider1.SetHelpStringKeyword(Me, "")
-        Me.HelpProvider1.SetHelpStringNavigator(Me, System.Windows.Forms.HelpNavigator.AssociateIndex)
+        Me.HelpProvider1.SetHelpString(Me, "")
+        Me.HelpProvider1.SetHelpKeyword(Me, "")
+        Me.HelpProvider1.SetHelpNavigator(Me, System.Windows.Forms.HelpNavigator.AssociateIndex)
         Me.Location = New System.Drawing.Point(389, 126)
         Me.Name = "frmProtectNew"
         Me.StartPosition = System.Windows.Forms.FormStartPosition.Manual

@@ -624,6 +624,30 @@ Module modMain
         End Try
 
     End Function
+
+    ''' <summary>
+    ''' Asks whether to save a window's unsaved changes before it closes. Returns True when the
+    ''' window must stay open: the user cancelled, or SaveChanges failed.
+    ''' </summary>
+    Public Function KeepOpenForChanges(ByVal SaveChanges As Func(Of Boolean)) As Boolean
+        Select Case MsgBox("Do you want to save the changes?", MsgBoxStyle.YesNoCancel Or MsgBoxStyle.Question)
+            Case MsgBoxResult.Yes
+                Return Not SaveChanges()
+            Case MsgBoxResult.Cancel
+                Return True
+        End Select
+        Return False
+    End Function
+
+    ''' <summary>
+    ''' The MeID of the row just inserted into strTable: autonumbers only grow, so it is the highest.
+    ''' </summary>
+    Public Function LastMeID(ByVal strTable As String, ByVal con As OleDbConnection) As Integer
+        Dim rdr As OleDbDataReader = New OleDbCommand("SELECT Max([MeID]) FROM [" & strTable & "]", con).ExecuteReader()
+        rdr.Read()
+        LastMeID = rdr.GetValue(0)
+        rdr.Close()
+    End Function
 #End Region
 
 
