@@ -39,19 +39,18 @@ Module TestSupport
     End Function
 
     ''' <summary>
-    ''' Runs action while a timer answers each modal window it opens: answer gets the window and
-    ''' acts on it (e.g. Press(f, "Yes")), returning True once it has.
+    ''' Runs action while a timer hands each window it shows to answer, which acts on it (e.g.
+    ''' Press(f, "Yes")) and returns True once it has. Returns the captions and texts seen.
     ''' </summary>
     Function Answering(ByVal answer As Func(Of Form, Boolean), ByVal action As Action) As List(Of String)
         Dim seen As New List(Of String)
         Dim handled As New List(Of Form)
         Dim timer As New Timer With {.Interval = 150}
         AddHandler timer.Tick, Sub()
-                                   For Each f As Form In Application.OpenForms
-                                       If f.Modal AndAlso f.Visible AndAlso Not handled.Contains(f) Then
-                                           seen.Add(f.Text & ": " & MessageText(f))
+                                   For Each f As Form In New List(Of Form)(Application.OpenForms.Cast(Of Form))
+                                       If f.Visible AndAlso Not handled.Contains(f) Then
+                                           If Not seen.Contains(f.Text & ": " & MessageText(f)) Then seen.Add(f.Text & ": " & MessageText(f))
                                            If answer(f) Then handled.Add(f)
-                                           Exit For
                                        End If
                                    Next
                                End Sub

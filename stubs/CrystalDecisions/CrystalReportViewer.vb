@@ -77,7 +77,7 @@ Namespace Global.CrystalDecisions.Windows.Forms
                 dlg.Filter = "Text files (*.txt)|*.txt|All files (*.*)|*.*"
                 dlg.FileName = CType(mobjReportSource, ReportDocument).SummaryInfo.ReportTitle & ".txt"
                 If dlg.ShowDialog(Me) = DialogResult.OK Then
-                    System.IO.File.WriteAllLines(dlg.FileName, CType(mobjReportSource, ReportDocument).ReportLines().ToArray())
+                    System.IO.File.WriteAllLines(dlg.FileName, CType(mobjReportSource, ReportDocument).ReportLines(100).ToArray())
                 End If
             End Using
         End Sub

@@ -70,40 +70,48 @@ Namespace Global.CrystalDecisions.CrystalReports.Engine
             Return table
         End Function
 
-        ' The report as lines of text: the title, then the rows. List lines separate the
-        ' columns with tabs.
-        Friend Function ReportLines() As List(Of String)
+        ' The report as lines of text of at most width characters: the title, then the rows. A list
+        ' gives each column an equal share of the line; a detailed report a line (or more) per field.
+        Friend Function ReportLines(ByVal width As Integer) As List(Of String)
             Dim table As DataTable = ReportTable()
             Dim lines As New List(Of String)
-            lines.Add(SummaryInfo.ReportTitle)
+            AddWrapped(lines, SummaryInfo.ReportTitle, width)
             lines.Add("")
             If Detailed Then
                 For Each row As DataRow In table.Rows
                     For Each col As DataColumn In table.Columns
-                        Dim parts() As String = Split(CStr(row(col)), vbLf)
-                        lines.Add(col.ColumnName & ": " & parts(0))
+                        Dim parts() As String = CStr(row(col)).Split(CChar(vbLf))
+                        AddWrapped(lines, col.ColumnName & ": " & parts(0), width)
                         For i As Integer = 1 To parts.Length - 1
-                            lines.Add("    " & parts(i))
+                            AddWrapped(lines, "    " & parts(i), width)
                         Next
                     Next
                     lines.Add("")
                 Next
             Else
-                Dim names As New List(Of String)
+                Dim size As Integer = Math.Max(2, width \ Math.Max(1, table.Columns.Count))
+                Dim line As String = ""
                 For Each col As DataColumn In table.Columns
-                    names.Add(col.ColumnName)
+                    line &= Left(col.ColumnName, size - 1).PadRight(size)
                 Next
-                lines.Add(Join(names.ToArray(), vbTab))
+                lines.Add(line.TrimEnd())
                 For Each row As DataRow In table.Rows
-                    Dim values As New List(Of String)
+                    line = ""
                     For Each col As DataColumn In table.Columns
-                        values.Add(CStr(row(col)).Replace(vbLf, " "))
+                        line &= Left(CStr(row(col)).Replace(vbLf, " "), size - 1).PadRight(size)
                     Next
-                    lines.Add(Join(values.ToArray(), vbTab))
+                    lines.Add(line.TrimEnd())
                 Next
             End If
             Return lines
         End Function
+
+        Private Shared Sub AddWrapped(ByVal lines As List(Of String), ByVal text As String, ByVal width As Integer)
+            Do
+                lines.Add(Left(text, width))
+                text = Mid(text, width + 1)
+            Loop While text <> ""
+        End Sub
 
         ' Text of one field: notes stored as RTF are printed as their plain text.
         Private Function FieldText(ByVal value As Object) As String
@@ -119,18 +127,14 @@ Namespace Global.CrystalDecisions.CrystalReports.Engine
             Return text
         End Function
 
-        ' Prints on the default printer. Page numbers start at 1; 0 as start or end page means
-        ' from the first or to the last page.
+        ' Prints on the default printer in a fixed-width font. Page numbers start at 1; 0 as start or
+        ' end page means from the first or to the last page.
         Public Sub PrintToPrinter(ByVal nCopies As Integer, ByVal collated As Boolean, ByVal startPageN As Integer, ByVal endPageN As Integer)
-            Dim lines As List(Of String) = ReportLines()
-            Dim tabs As Integer = 0
-            For Each line As String In lines
-                tabs = Math.Max(tabs, Split(line, vbTab).Length - 1)
-            Next
+            Dim lines As List(Of String) = Nothing
             Dim index As Integer = 0
             Dim page As Integer = 0
 
-            Using doc As New PrintDocument, font As New Font(FontFamily.GenericSansSerif, 9)
+            Using doc As New PrintDocument, font As New Font(FontFamily.GenericMonospace, 9)
                 doc.DocumentName = SummaryInfo.ReportTitle
                 doc.PrinterSettings.Copies = CShort(nCopies)
                 doc.PrinterSettings.Collate = collated
@@ -138,18 +142,21 @@ Namespace Global.CrystalDecisions.CrystalReports.Engine
                     Sub(sender As Object, e As PrintPageEventArgs)
                         Dim lineHeight As Single = font.GetHeight(e.Graphics)
                         Dim perPage As Integer = Math.Max(1, CInt(Int(e.MarginBounds.Height / lineHeight)))
-                        If page = 0 AndAlso startPageN > 1 Then
-                            index = Math.Min(lines.Count, (startPageN - 1) * perPage)
-                            page = startPageN - 1
+                        If lines Is Nothing Then
+                            ' Mono prints text only at a point (not in a rectangle), so the lines
+                            ' are made to fit the width.
+                            Dim charWidth As Single = e.Graphics.MeasureString(New String("M"c, 50), font).Width / 50
+                            lines = ReportLines(Math.Max(10, CInt(Int(e.MarginBounds.Width / charWidth))))
+                            If startPageN > 1 Then
+                                index = Math.Min(lines.Count, (startPageN - 1) * perPage)
+                                page = startPageN - 1
+                            End If
                         End If
                         page += 1
-                        Dim format As New StringFormat(StringFormatFlags.NoWrap)
-                        format.SetTabStops(0, New Single() {CSng(e.MarginBounds.Width / (tabs + 1))})
                         Dim y As Single = e.MarginBounds.Top
                         For i As Integer = 1 To perPage
                             If index >= lines.Count Then Exit For
-                            e.Graphics.DrawString(lines(index), font, Brushes.Black, _
-                                New RectangleF(e.MarginBounds.Left, y, e.MarginBounds.Width, lineHeight), format)
+                            e.Graphics.DrawString(lines(index), font, Brushes.Black, e.MarginBounds.Left, y)
                             y += lineHeight
                             index += 1
                         Next

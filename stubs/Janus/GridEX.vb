@@ -295,6 +295,7 @@ Namespace Janus.Windows.GridEX
         Private mAllowDelete As InheritableBoolean
         Private mAllowEdit As InheritableBoolean
         Private mRowHeaders As InheritableBoolean
+        Private mRowEdited As Boolean ' a cell of the current row was edited by the user
         Friend mBusy As Boolean ' set while code (not the user) changes the grid
 
         Public AllowAddNew As InheritableBoolean
@@ -441,6 +442,7 @@ Namespace Janus.Windows.GridEX
 
         Public Sub ClearStructure()
             mBusy = True
+            mRowEdited = False
             DataSource = Nothing
             Columns.Clear()
             mRoot = Nothing
@@ -619,18 +621,20 @@ Namespace Janus.Windows.GridEX
 
         Protected Overrides Sub OnCellEndEdit(ByVal e As DataGridViewCellEventArgs)
             MyBase.OnCellEndEdit(e)
+            mRowEdited = True
             If mRoot IsNot Nothing AndAlso e.ColumnIndex >= 0 AndAlso e.ColumnIndex < mRoot.Columns.Count Then
                 RaiseEvent CellEdited(Me, New ColumnActionEventArgs(mRoot.Columns(e.ColumnIndex)))
             End If
         End Sub
 
-        ' A row the user has edited is about to be kept; a cancel takes the edit back.
-        Protected Overrides Sub OnRowValidating(ByVal e As DataGridViewCellCancelEventArgs)
-            MyBase.OnRowValidating(e)
-            If Not IsCurrentRowDirty Then Return
+        ' Leaving a row the user has edited keeps the edit; a cancel takes the row's changes back.
+        Protected Overrides Sub OnRowLeave(ByVal e As DataGridViewCellEventArgs)
+            MyBase.OnRowLeave(e)
+            If Not mRowEdited Then Return
+            mRowEdited = False
             Dim args As New CancelEventArgs()
             RaiseEvent UpdatingRecord(Me, args)
-            If args.Cancel Then CancelEdit()
+            If args.Cancel Then RowData(e.RowIndex).RejectChanges()
         End Sub
 
         ' The Delete key deletes the selected rows when AllowDelete is True.
