@@ -122,14 +122,14 @@ Inherits System.Windows.Forms.UserControl
 
         'Load appointment interval in view
         Dim sngAppointmentInterval As Short = gobjSettings.AppointmentInterval
-        ' Settings 0 to 4 map to 60, 30, 15, 10 and 5 minute slots. Any other value leaves the
-        ' current interval unchanged.
+        ' Settings 0 to 4 are the Options combo's indexes: 5, 10, 15, 30 and 60 minute slots. Any
+        ' other value leaves the current interval unchanged.
         Select Case sngAppointmentInterval
-            Case CDbl("0") : Schedule.Interval = Interval.Minutes60
-            Case CDbl("1") : Schedule.Interval = Interval.Minutes30
+            Case CDbl("0") : Schedule.Interval = Interval.Minutes5
+            Case CDbl("1") : Schedule.Interval = Interval.Minutes10
             Case CDbl("2") : Schedule.Interval = Interval.Minutes15
-            Case CDbl("3") : Schedule.Interval = Interval.Minutes10
-            Case CDbl("4") : Schedule.Interval = Interval.Minutes5
+            Case CDbl("3") : Schedule.Interval = Interval.Minutes30
+            Case CDbl("4") : Schedule.Interval = Interval.Minutes60
         End Select
 
         Schedule.ShowTimeAsClocks = gobjSettings.ShowTimeAsClocks

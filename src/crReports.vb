@@ -52,7 +52,7 @@ Public Class crContacts
 
     Protected Overrides ReadOnly Property Columns() As String()
         Get
-            Return New String() {"Name", "Phone Home", "Phone_Home_1", "Phone 1", "Phone 2", "Mobile", "Fax"}
+            Return New String() {"Name", "Phone Home", "Phone 1", "Phone 2", "Mobile"}
         End Get
     End Property
 End Class

@@ -249,7 +249,7 @@ Partial Class frmAboutNew
 		Me.MinimizeBox = False
 		Me.Name = "frmAboutNew"
 		Me.ShowInTaskbar = False
-		Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterParent
+		Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
 		Me.Text = "About"
 		Me.Panel1.ResumeLayout(False)
 		Me.ResumeLayout(False)

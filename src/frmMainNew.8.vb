@@ -442,6 +442,15 @@ Partial Public Class frmMainNew
         End With
     End Sub
 
+    Private Sub CMBBar_SetupExtraFields_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles CMBBar_SetupExtraFields.Click
+        Dim frmFields As New frmSetupExtraFields
+
+        frmFields.IntGroupItemID = CLng(Mid(mLIElement.Key, 5))
+        frmFields.BookName = mLIElement.Text
+        frmFields.ShowDialog(Me)
+        frmFields.Dispose()
+    End Sub
+
     ''' <summary>
     ''' Renames the book or, when no book was right-clicked, the group, in the data file and in the
     ''' button bar.

@@ -1,6 +1,6 @@
 ' Stand-in for the Crystal Reports viewer control (CrystalDecisions.Windows.Forms.CrystalReportViewer),
 ' which cannot be had. It shows the rows of the report set as ReportSource in a read-only grid;
-' page moves scroll the grid by a screenful, Export saves the report's text lines to a file and
+' page moves go a screenful of rows up or down, Export saves the report's text lines to a file and
 ' Print prints them on the default printer. Only the members the Filo program uses.
 Imports CrystalDecisions.CrystalReports.Engine
 
@@ -9,7 +9,7 @@ Namespace Global.CrystalDecisions.Windows.Forms
     Public Class CrystalReportViewer
         Inherits System.Windows.Forms.UserControl
 
-        Private WithEvents grdRows As New DataGridView
+        Private grdRows As New DataGridView
         Private mobjReportSource As Object
 
         ' Kept for the program's settings; this viewer has no toolbar, group tree or drill-down.
@@ -58,16 +58,20 @@ Namespace Global.CrystalDecisions.Windows.Forms
             End If
         End Sub
 
+        ' A page is a screenful of rows: the current row moves by that many, which scrolls it
+        ' into view.
         Public Sub ShowPreviousPage()
-            If grdRows.RowCount > 0 Then
-                grdRows.FirstDisplayedScrollingRowIndex = Math.Max(0, grdRows.FirstDisplayedScrollingRowIndex - Math.Max(1, grdRows.DisplayedRowCount(False)))
-            End If
+            MoveRows(-1)
         End Sub
 
         Public Sub ShowNextPage()
-            If grdRows.RowCount > 0 Then
-                grdRows.FirstDisplayedScrollingRowIndex = Math.Min(grdRows.RowCount - 1, grdRows.FirstDisplayedScrollingRowIndex + Math.Max(1, grdRows.DisplayedRowCount(False)))
-            End If
+            MoveRows(1)
+        End Sub
+
+        Private Sub MoveRows(ByVal direction As Integer)
+            If grdRows.RowCount = 0 OrElse grdRows.CurrentCell Is Nothing Then Exit Sub
+            Dim row As Integer = grdRows.CurrentCell.RowIndex + direction * Math.Max(1, grdRows.DisplayedRowCount(False))
+            grdRows.CurrentCell = grdRows(grdRows.CurrentCell.ColumnIndex, Math.Max(0, Math.Min(grdRows.RowCount - 1, row)))
         End Sub
 
         ' Asks for a file and writes the report's text lines to it.

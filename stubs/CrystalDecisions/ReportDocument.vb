@@ -134,29 +134,32 @@ Namespace Global.CrystalDecisions.CrystalReports.Engine
             Dim index As Integer = 0
             Dim page As Integer = 0
 
-            Using doc As New PrintDocument, font As New Font(FontFamily.GenericMonospace, 9)
+            Using doc As New PrintDocument, font As New Font(FontFamily.GenericMonospace, 8)
                 doc.DocumentName = SummaryInfo.ReportTitle
                 doc.PrinterSettings.Copies = CShort(nCopies)
                 doc.PrinterSettings.Collate = collated
                 AddHandler doc.PrintPage, _
                     Sub(sender As Object, e As PrintPageEventArgs)
-                        Dim lineHeight As Single = font.GetHeight(e.Graphics)
-                        Dim perPage As Integer = Math.Max(1, CInt(Int(e.MarginBounds.Height / lineHeight)))
+                        ' Mono prints text drawn in the default unit (hundredths of an inch) at
+                        ' the wrong place, and text drawn into a rectangle not at all. So the page
+                        ' is drawn in points, each line at a point, with the character size
+                        ' measured and the lines cut to the width.
+                        e.Graphics.PageUnit = GraphicsUnit.Point
+                        Dim size As SizeF = e.Graphics.MeasureString(New String("M"c, 50), font)
+                        Dim lineHeight As Single = size.Height
+                        Dim perPage As Integer = Math.Max(1, CInt(Int(e.MarginBounds.Height * 0.72 / lineHeight)))
                         If lines Is Nothing Then
-                            ' Mono prints text only at a point (not in a rectangle), so the lines
-                            ' are made to fit the width.
-                            Dim charWidth As Single = e.Graphics.MeasureString(New String("M"c, 50), font).Width / 50
-                            lines = ReportLines(Math.Max(10, CInt(Int(e.MarginBounds.Width / charWidth))))
+                            lines = ReportLines(Math.Max(10, CInt(Int(e.MarginBounds.Width * 0.72 / (size.Width / 50)))))
                             If startPageN > 1 Then
                                 index = Math.Min(lines.Count, (startPageN - 1) * perPage)
                                 page = startPageN - 1
                             End If
                         End If
                         page += 1
-                        Dim y As Single = e.MarginBounds.Top
+                        Dim y As Single = e.MarginBounds.Top * 0.72F
                         For i As Integer = 1 To perPage
                             If index >= lines.Count Then Exit For
-                            e.Graphics.DrawString(lines(index), font, Brushes.Black, e.MarginBounds.Left, y)
+                            e.Graphics.DrawString(lines(index), font, Brushes.Black, e.MarginBounds.Left * 0.72F, y)
                             y += lineHeight
                             index += 1
                         Next

@@ -27,6 +27,10 @@ Namespace Janus.Windows.CalendarCombo
         Private mShowUpDown As Boolean
         Private mDropDown As New DropDownCalendarSettings
 
+        Public Sub New()
+            Format = DateTimePickerFormat.Short
+        End Sub
+
         Public Property BorderStyle As BorderStyle
 
         Public Property BindableValue() As Date

@@ -290,15 +290,15 @@ Namespace Janus.Windows.GridEX
         Private mTable As DataTable
         Private mRoot As GridEXTable
         Private mLayout As GridEXLayout
-        Private mView As View
         Private mSelectionMode As SelectionMode
-        Private mAllowDelete As InheritableBoolean
         Private mAllowEdit As InheritableBoolean
         Private mRowHeaders As InheritableBoolean
         Private mRowEdited As Boolean ' a cell of the current row was edited by the user
         Friend mBusy As Boolean ' set while code (not the user) changes the grid
 
+        Public View As View ' kept only: rows are always shown as a table
         Public AllowAddNew As InheritableBoolean
+        Public AllowDelete As InheritableBoolean ' the Delete key deletes the selected rows when True
         Public GroupByBoxVisible As Boolean
         Public CardHeaders As Boolean
         Public ReadOnly GroupRowFormatStyle As New GridEXFormatStyle()
@@ -328,15 +328,6 @@ Namespace Janus.Windows.GridEX
             End Get
         End Property
 
-        Public Property View() As View
-            Get
-                Return mView
-            End Get
-            Set(ByVal value As View)
-                mView = value
-            End Set
-        End Property
-
         Public Shadows Property SelectionMode() As SelectionMode
             Get
                 Return mSelectionMode
@@ -344,15 +335,6 @@ Namespace Janus.Windows.GridEX
             Set(ByVal value As SelectionMode)
                 mSelectionMode = value
                 MultiSelect = (value = SelectionMode.MultipleSelection)
-            End Set
-        End Property
-
-        Public Property AllowDelete() As InheritableBoolean
-            Get
-                Return mAllowDelete
-            End Get
-            Set(ByVal value As InheritableBoolean)
-                mAllowDelete = value
             End Set
         End Property
 
@@ -476,8 +458,8 @@ Namespace Janus.Windows.GridEX
             GoToRow(Math.Max(Row - 1, 0))
         End Sub
 
-        ' Makes the first row at or after startRow (below 0: from the top) whose value in the column
-        ' matches the current one, and tells whether there was one. Only forward searches are made.
+        ' Makes current the first row at or after startRow (below 0: from the top) whose value in the
+        ' column matches value, and tells whether there was one. It always searches forward.
         Public Function Find(ByVal column As GridEXColumn, ByVal conditionOperator As ConditionOperator, ByVal value As Object, ByVal startRow As Integer, ByVal direction As Integer) As Boolean
             For i As Integer = Math.Max(startRow, 0) To Rows.Count - 1
                 If Matches(RowData(i)(column.Key), conditionOperator, value) Then
@@ -640,7 +622,7 @@ Namespace Janus.Windows.GridEX
         ' The Delete key deletes the selected rows when AllowDelete is True.
         Protected Overrides Sub OnKeyDown(ByVal e As KeyEventArgs)
             MyBase.OnKeyDown(e)
-            If e.KeyCode = Keys.Delete AndAlso mAllowDelete = InheritableBoolean.True AndAlso Not IsCurrentCellInEditMode Then Delete()
+            If e.KeyCode = Keys.Delete AndAlso AllowDelete = InheritableBoolean.True AndAlso Not IsCurrentCellInEditMode Then Delete()
         End Sub
 
         ' Enter does not move to the next row (the program opens the current row on Enter's KeyUp).

@@ -928,7 +928,7 @@ Namespace Janus.Windows.Schedule
                 g.DrawLine(Pens.Silver, x, 0, x, HeaderHeight + rows * rowH)
                 g.FillRectangle(SystemBrushes.Control, x, 0, colW, HeaderHeight)
                 g.DrawRectangle(SystemPens.ControlDark, x, 0, colW, HeaderHeight)
-                g.DrawString(days(i).ToString("dddd, MMMM d"), DayFont, If(days(i) = Today, Brushes.Red, Brushes.Black), _
+                g.DrawString(days(i).ToString(If(colW >= 160, "dddd, MMMM d", "ddd d")), DayFont, If(days(i) = Today, Brushes.Red, Brushes.Black), _
                              New RectangleF(x + 2, 3, colW - 4, HeaderHeight - 3), fmt)
             Next
             Dim gutter As New SolidBrush(HourBackgroundStyle.BackColor)
@@ -956,6 +956,8 @@ Namespace Janus.Windows.Schedule
                 g.DrawImage(ImageList.Images(app.ImageIndex1), tx, r.Y + 1)
                 tx += ImageList.ImageSize.Width + 2
             End If
+            ' Tall boxes wrap their text.
+            If r.Height >= 2 * Font.Height Then fmt = New StringFormat() With {.Trimming = StringTrimming.EllipsisWord}
             g.DrawString(text, Font, Brushes.Black, New RectangleF(tx, r.Y + 1, r.Right - tx, r.Height - 1), fmt)
         End Sub
 
@@ -1023,10 +1025,10 @@ Namespace Janus.Windows.Schedule
             End If
         End Sub
 
-        ' Typing on a selected slot starts a new appointment edited in place.
+        ' Typing on a selected slot (no appointment selected) starts a new appointment edited in place.
         Protected Overrides Sub OnKeyPress(ByVal e As KeyPressEventArgs)
             MyBase.OnKeyPress(e)
-            If e.Handled OrElse Char.IsControl(e.KeyChar) OrElse mEditor IsNot Nothing Then Return
+            If e.Handled OrElse Char.IsControl(e.KeyChar) OrElse mEditor IsNot Nothing OrElse SelectedAppointments.Count > 0 Then Return
             Dim r As RectangleF = SlotRectangle(mSelStart)
             If r.IsEmpty Then Return
             r.Offset(AutoScrollPosition.X, AutoScrollPosition.Y)
@@ -1097,6 +1099,16 @@ Namespace Janus.Windows.Schedule
 
         Public Sub New()
             MaxSelectionCount = 42
+            Font = New Font(Font.FontFamily, 8)
+        End Sub
+
+        ' Mono's MonthCalendar draws no days at some font sizes (8.25 and 9 among them); 8 points works.
+        Protected Overrides Sub OnFontChanged(ByVal e As EventArgs)
+            If Font.Size <> 8 Then
+                Font = New Font(Font.FontFamily, 8, Font.Style)
+                Return
+            End If
+            MyBase.OnFontChanged(e)
         End Sub
 
         Public Sub BeginInit() Implements ISupportInitialize.BeginInit
