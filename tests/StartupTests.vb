@@ -16,8 +16,8 @@ Public Class StartupTests
         fSplash = New frmSplashNew
         Registry.CurrentUser.CreateSubKey("Software\Melvivik Systems\FiLO XP").SetValue("DataPath", gobjSettings.DataPath)
         Answering(Function(f)
-                      ' The main window counts once no dialog of its start is open any more.
-                      If TypeOf f Is frmMainNew AndAlso Not Application.OpenForms.Cast(Of Form).Any(Function(o) o.Modal AndAlso o.Visible) Then
+                      ' The main window is in front once no dialog of its start is open any more.
+                      If TypeOf f Is frmMainNew Then
                           blnShown = True
                           If inspect IsNot Nothing Then inspect(CType(f, frmMainNew))
                           f.Close()

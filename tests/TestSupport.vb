@@ -24,6 +24,23 @@ Module TestSupport
         Return strFile
     End Function
 
+    ''' <summary>
+    ''' A fresh data file and the main window opened on it, as the program opens it after start-up.
+    ''' </summary>
+    Function OpenMainWindow() As frmMainNew
+        NewDatabase()
+        Dim frmMain As New frmMainNew
+        frmMain.Show()
+        Application.DoEvents()
+        Return frmMain
+    End Function
+
+    ''' <summary>Raises a mouse press on a control, as a click of button at (x, y) would.</summary>
+    Sub MouseDownOn(ByVal target As Control, ByVal button As MouseButtons, ByVal x As Integer, ByVal y As Integer)
+        GetType(Control).GetMethod("OnMouseDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance) _
+            .Invoke(target, New Object() {New MouseEventArgs(button, 1, x, y, 0)})
+    End Sub
+
     ''' <summary>Reads the data file straight through SQLite, beside the program's own data access.</summary>
     Function Query(ByVal strSQL As String, ParamArray values() As Object) As DataTable
         Dim table As New DataTable
@@ -39,20 +56,20 @@ Module TestSupport
     End Function
 
     ''' <summary>
-    ''' Runs action while a timer hands each window it shows to answer, which acts on it (e.g.
-    ''' Press(f, "Yes")) and returns True once it has. Returns the captions and texts seen.
+    ''' Runs action while a timer hands the window in front to answer, which acts on it (e.g.
+    ''' Press(f, "Yes")) and returns True once it is done with it. Returns the captions and texts
+    ''' seen.
     ''' </summary>
     Function Answering(ByVal answer As Func(Of Form, Boolean), ByVal action As Action) As List(Of String)
         Dim seen As New List(Of String)
         Dim handled As New List(Of Form)
         Dim timer As New Timer With {.Interval = 150}
         AddHandler timer.Tick, Sub()
-                                   For Each f As Form In New List(Of Form)(Application.OpenForms.Cast(Of Form))
-                                       If f.Visible AndAlso Not handled.Contains(f) Then
-                                           If Not seen.Contains(f.Text & ": " & MessageText(f)) Then seen.Add(f.Text & ": " & MessageText(f))
-                                           If answer(f) Then handled.Add(f)
-                                       End If
-                                   Next
+                                   ' Only the window in front, the one opened last, is answered.
+                                   Dim f As Form = Application.OpenForms.Cast(Of Form).LastOrDefault(Function(o) o.Visible)
+                                   If f Is Nothing OrElse handled.Contains(f) Then Exit Sub
+                                   If Not seen.Contains(f.Text & ": " & MessageText(f)) Then seen.Add(f.Text & ": " & MessageText(f))
+                                   If answer(f) Then handled.Add(f)
                                End Sub
         timer.Start()
         Try
@@ -64,11 +81,14 @@ Module TestSupport
         Return seen
     End Function
 
-    ''' <summary>Clicks the button of f whose caption, without its accelerator, is caption.</summary>
+    ''' <summary>
+    ''' Clicks the button of f whose caption, without its accelerator, is caption. The click is
+    ''' posted, so a dialog it opens runs from the window's own message loop.
+    ''' </summary>
     Function Press(ByVal f As Control, ByVal caption As String) As Boolean
         For Each c As Control In f.Controls
             If TypeOf c Is Button AndAlso c.Text.Replace("&", "") = caption Then
-                CType(c, Button).PerformClick()
+                c.BeginInvoke(New MethodInvoker(AddressOf CType(c, Button).PerformClick))
                 Return True
             End If
             If Press(c, caption) Then Return True
@@ -76,8 +96,14 @@ Module TestSupport
         Return False
     End Function
 
+    ''' <summary>The texts a window shows: its labels, and a message box's own message.</summary>
     Function MessageText(ByVal f As Control) As String
         Dim text As String = ""
+        If TypeOf f Is Form Then
+            For Each field As Reflection.FieldInfo In f.GetType().GetFields(Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+                If field.FieldType Is GetType(String) AndAlso field.DeclaringType.Assembly Is GetType(Form).Assembly Then text &= field.GetValue(f) & " "
+            Next
+        End If
         For Each c As Control In f.Controls
             If TypeOf c Is Label Then text &= c.Text & " "
             text &= MessageText(c)
