@@ -205,7 +205,7 @@ Friend Class Settings
             ' assembly. It is recomputed on every read, so it is never empty.
             If mvarDataPath = "" Then
                 DataPath = System.IO.Path.GetDirectoryName(System.Reflection.Assembly.GetExecutingAssembly.Location)
-                DataPath = DataPath & "\FiLO XP.dat"
+                DataPath = DataPath & "\" & gstrConstDatabaseName
             Else
                 DataPath = mvarDataPath
             End If
@@ -219,7 +219,8 @@ Friend Class Settings
         Get
             Dim strData As String
             Dim shtSlash As Short
-            strData = DataPath
+            ' A "/", as Mono's file dialogs give, separates folders as "\" does.
+            strData = Replace(DataPath, "/", "\")
             ' Each pass drops everything up to and including the first backslash, until none is
             ' left. Example: "C:\Data\x.dat" becomes "Data\x.dat", then "x.dat". A path with no
             ' backslash is returned whole.

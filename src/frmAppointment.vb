@@ -66,6 +66,7 @@ Public Class frmAppointment
     Private Sub frmAppointment_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' The Recurring tab is hidden, but its controls and their handlers still exist.
         TabControl1.TabPages.Remove(TabPage2)
+        mblnFormLoaded = True
     End Sub
 
     Private Sub frmAppointment_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Activated

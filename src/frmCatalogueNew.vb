@@ -593,7 +593,11 @@ Public Class frmCatalogueNew
                     While myDr.Read
                         strURL = CStr(myDr("Link") & "")
                     End While
-                    If strURL <> "" Then
+                    ' Mono's shell execute does not reach the desktop's handler, so xdg-open is
+                    ' run for links and files there.
+                    If strURL <> "" And Environment.OSVersion.Platform = PlatformID.Unix Then
+                        System.Diagnostics.Process.Start("xdg-open", """" & strURL & """")
+                    ElseIf strURL <> "" Then
                         System.Diagnostics.Process.Start(strURL)
                     End If
                 Else
@@ -601,7 +605,11 @@ Public Class frmCatalogueNew
                         ' Removes the display root segment from FullPath. For example, "My
                         ' Note\Docs\a.txt" with base "C:\Data\" opens "C:\Data\Docs\a.txt".
                         Dim strTempPath As String = Mid(e.Node.FullPath, InStr(e.Node.FullPath, "\") + 1)
-                        Process.Start(mstrRootBasePath & strTempPath)
+                        If Environment.OSVersion.Platform = PlatformID.Unix Then
+                            Process.Start("xdg-open", """" & Replace(mstrRootBasePath & strTempPath, "\", "/") & """")
+                        Else
+                            Process.Start(mstrRootBasePath & strTempPath)
+                        End If
                     Else
                         MsgBox("Complete path is not available to open this file.", MsgBoxStyle.Information)
                     End If

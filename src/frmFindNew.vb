@@ -11,6 +11,10 @@ Public Class frmFindNew
     ''' main window.
     ''' </summary>
     Dim frmMainForm As frmMainNew
+    ''' <summary>
+    ''' Set by Stop. The result loops end at their next row once it is set.
+    ''' </summary>
+    Dim mblnStopSearch As Boolean
 
     Private Sub frmFindNew_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Try
@@ -312,6 +316,7 @@ Public Class frmFindNew
 
     Private Sub cmdFindNext_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdFindNext.Click
         ' Tab index 0 is contacts, 1 is notes, and any other tab is file cabinets.
+        mblnStopSearch = False
         If TabControl1.SelectedIndex = 0 Then
             FindInAddresses()
         ElseIf TabControl1.SelectedIndex = 1 Then
@@ -401,6 +406,8 @@ Public Class frmFindNew
                 System.Windows.Forms.Application.DoEvents()
                 intRecordNo = -1
                 For Each drRow In dsRefernences.Tables(0).Rows
+                    System.Windows.Forms.Application.DoEvents()
+                    If mblnStopSearch Then Exit For
 
                     lvwItem = New ListViewItem
                     lvwItem.Text = drRow("Title")
@@ -550,6 +557,8 @@ Public Class frmFindNew
                 System.Windows.Forms.Application.DoEvents()
                 intRecordNo = -1
                 For Each drRow In dsRefernences.Tables(0).Rows
+                    System.Windows.Forms.Application.DoEvents()
+                    If mblnStopSearch Then Exit For
                     lvwItem = New ListViewItem
                     lvwItem.Text = drRow("Name")
                     lvwItem.ImageIndex = 2
@@ -702,6 +711,8 @@ Public Class frmFindNew
                 System.Windows.Forms.Application.DoEvents()
                 intRecordNo = -1
                 For Each mdrNotes In mdsNotes.Tables(0).Rows
+                    System.Windows.Forms.Application.DoEvents()
+                    If mblnStopSearch Then Exit For
                     ' intRecordNo starts at -1 and only changes while "Show All Matches" is off.
                     ' In that case consecutive rows with the same ForeignKey add just one list
                     ' item. Rows come in MeID order, so matches for one reference that are not
@@ -941,7 +952,7 @@ Public Class frmFindNew
     End Property
 
     Private Sub cmdStop_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdStop.Click
-
+        mblnStopSearch = True
     End Sub
 
     Private Sub mnuCM_Open_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuCM_Open.Click

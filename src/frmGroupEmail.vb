@@ -215,7 +215,13 @@ Partial Public Class frmGroupEmail
 
             ' Drops the trailing "; " separator, so "a@x; b@y; " becomes "a@x; b@y".
             msbEmailAddress.Remove(msbEmailAddress.Length - 2, 2)
-            Diagnostics.Process.Start("mailto:" & msbEmailAddress.ToString)
+            ' Mono's shell execute does not reach the desktop's handler, so xdg-open is run for
+            ' the mailto: URL there.
+            If Environment.OSVersion.Platform = PlatformID.Unix Then
+                Diagnostics.Process.Start("xdg-open", """mailto:" & msbEmailAddress.ToString & """")
+            Else
+                Diagnostics.Process.Start("mailto:" & msbEmailAddress.ToString)
+            End If
 
         Catch ex As Exception
             HandleException(ex, True)

@@ -42,7 +42,10 @@ Public Class frmHourSelector
 		End If
 	End Sub
 	Private Sub lbl1200am_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles lbl1200.MouseLeave, lbl1130.MouseLeave, lbl1100.MouseLeave, lbl1030.MouseLeave, lbl1000.MouseLeave, lbl0930.MouseLeave, lbl0900.MouseLeave, lbl0830.MouseLeave, lbl0800.MouseLeave, lbl0730.MouseLeave, lbl0700.MouseLeave, lbl0630.MouseLeave, lbl0600.MouseLeave, lbl0530.MouseLeave, lbl0500.MouseLeave, lbl0430.MouseLeave, lbl0400.MouseLeave, lbl0330.MouseLeave, lbl0300.MouseLeave, lbl0230.MouseLeave, lbl0200.MouseLeave, lbl0130.MouseLeave, lbl0100.MouseLeave, lbl0030.MouseLeave, lbl0000.MouseLeave, lbl1530.MouseLeave, lbl1500.MouseLeave, lbl1430.MouseLeave, lbl1400.MouseLeave, lbl1330.MouseLeave, lbl1300.MouseLeave, lbl1230.MouseLeave, lbl2330.MouseLeave, lbl2300.MouseLeave, lbl2230.MouseLeave, lbl2200.MouseLeave, lbl2130.MouseLeave, lbl2100.MouseLeave, lbl2030.MouseLeave, lbl2000.MouseLeave, lbl1930.MouseLeave, lbl1900.MouseLeave, lbl1830.MouseLeave, lbl1800.MouseLeave, lbl1730.MouseLeave, lbl1700.MouseLeave, lbl1630.MouseLeave, lbl1600.MouseLeave
-		If TypeOf sender Is System.Windows.Forms.Label Then
+		' Changing the border makes a new window for the label, which raises MouseLeave while the
+		' pointer is still over it; that one is ignored, or enter and leave would follow each other
+		' without end.
+		If TypeOf sender Is System.Windows.Forms.Label AndAlso Not CType(sender, Control).ClientRectangle.Contains(CType(sender, Control).PointToClient(Cursor.Position)) Then
 			CType(sender, System.Windows.Forms.Label).BorderStyle = BorderStyle.None
 		End If
 	End Sub

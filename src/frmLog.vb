@@ -396,7 +396,11 @@ Public Class frmLog
 
     Private Sub frmLog_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs)
         ' Save and Close has already saved; any other way out offers to save unsaved edits.
-        If mstrState <> "" Then e.Cancel = KeepOpenForChanges(AddressOf SaveRecord)
+        If mstrState <> "" Then
+            e.Cancel = KeepOpenForChanges(AddressOf SaveRecord)
+            ' Saved here, the entry is shown again in the parent's log, as after Save and Close.
+            If mstrState = "" Then Me.DialogResult = System.Windows.Forms.DialogResult.OK
+        End If
     End Sub
 
     Private Function SaveRecord() As Boolean

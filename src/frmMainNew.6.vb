@@ -299,11 +299,13 @@ Partial Public Class frmMainNew
     End Sub
 
     Private Sub GridEX1_MouseMove(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles GridEX1.MouseMove
-        If mblnItemIsDragged = True Then
+        If mblnItemIsDragged = True And e.Button = MouseButtons.Left Then
             ' DoDragDrop does not return until the drop ends, so ButtonBar1_DragDrop still sees
             ' mblnItemIsDragged as True for a drag that started in the grid. A False flag there
-            ' means the drag began elsewhere, such as a side bar item.
-            txtDrag.DoDragDrop(txtDrag.Text, DragDropEffects.Copy Or DragDropEffects.Move)
+            ' means the drag began elsewhere, such as a side bar item. The drag starts from the
+            ' grid, a shown control (Mono cannot drag from the hidden txtDrag), and only with the
+            ' button held, so the moves Mono passes on during the drag do not start another one.
+            GridEX1.DoDragDrop(txtDrag.Text, DragDropEffects.Copy Or DragDropEffects.Move)
             mblnItemIsDragged = False
         End If
     End Sub

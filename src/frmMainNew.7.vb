@@ -551,11 +551,12 @@ Partial Public Class frmMainNew
                 ' Returns Nothing on an exception, which matches "" here, so an error counts as a
                 ' cancel.
                 strBackupAs = GetBackupAsFolderFile()
-                Select Case strBackupAs
+                ' Both paths are compared with "/" separators, as Mono's dialog returns them.
+                Select Case Replace(strBackupAs, "\", "/")
                     Case "" ' User has cancelled
                         Exit Sub
 
-                    Case gobjSettings.DataPath ' Check if user is trying to over-write current folder
+                    Case Replace(gobjSettings.DataPath, "\", "/") ' Check if user is trying to over-write current folder
                         MsgBox("You cannot backup the database to the FiLO XP folder.", MsgBoxStyle.Information + MsgBoxStyle.OkOnly)
 
                     Case Else ' Back Up As file is valid folder so jump out of loop

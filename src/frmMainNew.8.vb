@@ -152,6 +152,8 @@ Partial Public Class frmMainNew
                     movwOrganizer.Size = pnlRightGridAbcContainer.Size
 
                     mblnOrganizerIsLoaded = True
+                    lblCaption.Text = " " & Format(movwOrganizer.Calendar.CurrentDate, "Long Date") & " - Organizer"
+                    Me.Text = lblCaption.Text
                 Else
 
                     For Each objControl As Control In pnlRightGridAbcContainer.Controls
@@ -230,6 +232,10 @@ Partial Public Class frmMainNew
         If RegisteredYet() Then
             MM_Help.MenuItems.Remove(mnuRegister)
         ElseIf Not EvaluationCheck() Then
+            ' Nothing has been opened yet, so there is nothing to save on the way out. The window
+            ' closes before it is ever shown; without its menu, Mono does not try to attach one to it.
+            blnIsToBeUnloaded = True
+            Me.Menu = Nothing
             Me.Close()
             Exit Sub
         End If
@@ -253,6 +259,7 @@ Partial Public Class frmMainNew
     End Sub
 
     Private Sub frmMainNew_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
+        If blnIsToBeUnloaded Then Exit Sub
         SaveWindowSettings()
         SaveButtonBarItems()
         GridEX1_GroupsChanged(GridEX1, Nothing)
@@ -279,7 +286,9 @@ Partial Public Class frmMainNew
             mLIElement = itmClicked
             mjbbItemRightClick = itmClicked
             If itmClicked Is Nothing Then
-                mabrGroupRightClick = ButtonBar1.SelectedGroup
+                ' A group's header, or else the open group's empty space.
+                mabrGroupRightClick = ButtonBar1.GetGroupFromPoint(New Point(e.X, e.Y))
+                If mabrGroupRightClick Is Nothing Then mabrGroupRightClick = ButtonBar1.SelectedGroup
             Else
                 mabrGroupRightClick = itmClicked.Group
             End If
@@ -527,6 +536,7 @@ Partial Public Class frmMainNew
         frmRegister.FormMainInstance = Me
         frmRegister.HasNotExpiredYet = True
         frmRegister.RegisterProgram()
+        frmRegister.Dispose()
     End Sub
 
     Private Sub mnuHelpContents_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuHelpContents.Click

@@ -710,10 +710,10 @@ Partial Public Class frmNotesNew
             ' Open the Window sub-section of tha FiLO Registry section.
             '   - if not found build subkey.
             '----------------------------------------------------------
-            objSubKey = Registry.CurrentUser.OpenSubKey("Software\Northwind Software\FiLO XP\Notes", True)
+            objSubKey = Registry.CurrentUser.OpenSubKey("Software\Melvivik Systems\FiLO XP\Notes", True)
             If objSubKey Is Nothing Then
-                Registry.CurrentUser.CreateSubKey("Software\Northwind Software\FiLO XP\Notes")
-                objSubKey = Registry.CurrentUser.OpenSubKey("Software\Northwind Software\FiLO XP\Notes", True)
+                Registry.CurrentUser.CreateSubKey("Software\Melvivik Systems\FiLO XP\Notes")
+                objSubKey = Registry.CurrentUser.OpenSubKey("Software\Melvivik Systems\FiLO XP\Notes", True)
             End If
 
             ' Set up registry data

@@ -10,7 +10,13 @@ Partial Public Class frmNotesNew
         If Trim(txtEmail.Text) <> "" Then
             ' The mail client opens before the logging prompt, so answering No, or a failed log,
             ' still leaves the message open.
-            Process.Start("mailto:" & txtEmail.Text)
+            ' Mono's shell execute does not reach the desktop's handler, so xdg-open is run for
+            ' the mailto: URL there.
+            If Environment.OSVersion.Platform = PlatformID.Unix Then
+                Process.Start("xdg-open", """mailto:" & txtEmail.Text & """")
+            Else
+                Process.Start("mailto:" & txtEmail.Text)
+            End If
             'Check if the user wants to log Phone Calls and Emails
             If gobjSettings.LogEmails Then
                 ' The prompt appears only when logging is on; with asking off, every email opened
@@ -29,8 +35,14 @@ Partial Public Class frmNotesNew
     End Sub
 
     Private Sub btnWeb_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnWeb.Click
-        If (Trim(txtWeb.Text) <> "") And (Trim(txtWeb.Text) <> "http://") Then _
-            Process.Start(txtWeb.Text)
+        If (Trim(txtWeb.Text) <> "") And (Trim(txtWeb.Text) <> "http://") Then
+            ' As for e-mail, xdg-open opens the page under Mono.
+            If Environment.OSVersion.Platform = PlatformID.Unix Then
+                Process.Start("xdg-open", """" & txtWeb.Text & """")
+            Else
+                Process.Start(txtWeb.Text)
+            End If
+        End If
     End Sub
 
 End Class

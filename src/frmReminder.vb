@@ -199,6 +199,7 @@ Public Class frmReminder
         'close form if listview empty
         If lvwReminders.Items.Count = 0 Then
             Me.Close()
+            viewOrganizerViewRef.frmReminderProperty = Nothing
         End If
     End Sub
 
@@ -239,7 +240,8 @@ Public Class frmReminder
 
         Dim item As System.Windows.Forms.ListViewItem
         Dim prevApp As Janus.Windows.Schedule.ScheduleAppointment
-        For Each item In lvwReminders.Items
+        ' A copy, since each dismissal takes its row out of the list.
+        For Each item In New ArrayList(lvwReminders.Items)
             prevApp = CType(item.Tag, Janus.Windows.Schedule.ScheduleAppointment)
 
             DismissAppointment(CType(item.Tag, Janus.Windows.Schedule.ScheduleAppointment))

@@ -310,11 +310,10 @@ Public Class frmOptionsNew
                 .ShowOrganizerAtStartup = chkShowOrganizerAtStartup.Checked
                 .StartUpOrganizerView = cboOrganizerView.SelectedIndex
 
+                .NativeCountry = Trim(txtCountry.Text)
 
                 .SaveSettings()
                 .ReadSettings()
-                ' Set after the save and reload, so the reload cannot replace the typed country.
-                .NativeCountry = Trim(txtCountry.Text)
             End With
 
             Me.Close()

@@ -266,6 +266,21 @@ Module modMain
         Dim rstring As String
         Dim ritemLen As Integer
 
+        ' kernel32 is a Windows DLL: elsewhere the INI file is read here as it would read it. The
+        ' first match wins, and a key that is not found gives Nothing.
+        If Environment.OSVersion.Platform = PlatformID.Unix Then
+            Dim strSection As String = ""
+            For Each strLine As String In System.IO.File.ReadAllLines(inifile)
+                strLine = Trim(strLine)
+                If Left(strLine, 1) = "[" Then
+                    strSection = Mid(strLine, 2, Len(strLine) - 2)
+                ElseIf StrComp(strSection, lpSectionName, CompareMethod.Text) = 0 And InStr(strLine, "=") > 0 Then
+                    If StrComp(Trim(Left(strLine, InStr(strLine, "=") - 1)), lpKeyName, CompareMethod.Text) = 0 Then Return Mid(strLine, InStr(strLine, "=") + 1)
+                End If
+            Next
+            Return rstring
+        End If
+
         Dim buf As String
         ' The buffer holds 2048 characters. Longer values are cut off.
         buf = Space(2048)
@@ -305,6 +320,15 @@ Module modMain
 
     Public Function GetFolder(ByRef AnyForm As Form) As String
         Try
+            ' shell32 is a Windows DLL: elsewhere the managed folder browser does the same. When no
+            ' folder is chosen, the result is "".
+            If Environment.OSVersion.Platform = PlatformID.Unix Then
+                Dim dlgFolder As New FolderBrowserDialog
+                dlgFolder.Description = "Please select the drive or folder you wish to scan."
+                If dlgFolder.ShowDialog(AnyForm) = DialogResult.OK Then Return dlgFolder.SelectedPath
+                Return ""
+            End If
+
             Dim bi As BROWSEINFO
             Dim pidl As Integer
             Dim ret2 As Integer

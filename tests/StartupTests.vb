@@ -61,12 +61,14 @@ Public Class StartupTests
         NewDatabase()
         Dim strStarted As String = Format(Now.AddDays(-61), "M/d/yyyy")
         Query("UPDATE IntSetting SET Extra = ?, Extra1 = ? WHERE Name = 'RegisteredVersion'", strStarted, strStarted)
-        Dim blnAsked As Boolean
+        Dim blnAsked, blnError As Boolean
         Assert.False(Start(Function(f)
                                If TypeOf f Is frmRegisterNew Then blnAsked = True
+                               If TypeOf f Is ExceptionMessage Then blnError = True
                                Return Press(f, "Cancel") OrElse Press(f, "OK")
                            End Function))
         Assert.True(blnAsked)
+        Assert.False(blnError)
         Assert.Equal("EXPIRED", Trial()("Extra1"))
     End Sub
 

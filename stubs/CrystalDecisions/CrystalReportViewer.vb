@@ -53,6 +53,9 @@ Namespace Global.CrystalDecisions.Windows.Forms
         Public Sub Zoom(ByVal zoomLevel As Integer)
             If zoomLevel <= 2 Then
                 grdRows.AutoSizeColumnsMode = DataGridViewAutoSizeColumnsMode.Fill
+                ' Mono spreads the columns over the width again only when the grid is resized.
+                grdRows.Width += 1
+                grdRows.Width -= 1
             Else
                 grdRows.AutoSizeColumnsMode = DataGridViewAutoSizeColumnsMode.AllCells
             End If

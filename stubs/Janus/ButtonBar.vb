@@ -318,6 +318,11 @@ Namespace Janus.Windows.ButtonBar
             Return TryCast(HitTest(pt), ButtonBarItem)
         End Function
 
+        ' The group whose header is under a point in client coordinates, or Nothing.
+        Public Function GetGroupFromPoint(ByVal pt As Point) As ButtonBarGroup
+            Return TryCast(HitTest(pt), ButtonBarGroup)
+        End Function
+
         Friend Sub Relayout()
             AutoScrollMinSize = New Size(0, TotalHeight())
             Invalidate()
@@ -418,6 +423,29 @@ Namespace Janus.Windows.ButtonBar
             ' Remembered before the MouseDown handlers run, in case one starts a drag.
             If e.Button = MouseButtons.Left Then mDownOn = HitTest(e.Location) Else mDownOn = Nothing
             MyBase.OnMouseDown(e)
+        End Sub
+
+        ' Pressing an item and moving away drags it to another group.
+        Protected Overrides Sub OnMouseMove(ByVal e As MouseEventArgs)
+            MyBase.OnMouseMove(e)
+            Dim item As ButtonBarItem = TryCast(mDownOn, ButtonBarItem)
+            If item Is Nothing OrElse e.Button <> MouseButtons.Left OrElse HitTest(e.Location) Is item Then Exit Sub
+            mDownOn = Nothing
+            DoDragDrop(New DataObject(item), DragDropEffects.Move)
+        End Sub
+
+        ' Dragging over a group's header opens that group.
+        Protected Overrides Sub OnDragOver(ByVal e As DragEventArgs)
+            Dim grp As ButtonBarGroup = TryCast(HitTest(PointToClient(New Point(e.X, e.Y))), ButtonBarGroup)
+            If grp IsNot Nothing AndAlso grp IsNot mSelectedGroup Then SelectedGroup = grp
+            MyBase.OnDragOver(e)
+        End Sub
+
+        ' A dragged item is dropped into the open group before the DragDrop handlers run.
+        Protected Overrides Sub OnDragDrop(ByVal e As DragEventArgs)
+            Dim item As ButtonBarItem = TryCast(e.Data.GetData(GetType(ButtonBarItem)), ButtonBarItem)
+            If item IsNot Nothing AndAlso mSelectedGroup IsNot Nothing AndAlso item.Group IsNot mSelectedGroup Then mSelectedGroup.Items.Add(item)
+            MyBase.OnDragDrop(e)
         End Sub
 
         ' A left click (press and release on the same header or item) opens the group or selects
