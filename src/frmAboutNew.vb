@@ -70,7 +70,7 @@ Public Class frmAboutNew
 
         ' The label text is passed to the shell as-is, so it must stay an address the default
         ' browser can open.
-        System.Diagnostics.Process.Start(lnkWeb.Text)
+        OpenWithDesktop(lnkWeb.Text)
 
     End Sub
 
@@ -79,7 +79,7 @@ Public Class frmAboutNew
         ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) _
         Handles lnkEmail.LinkClicked
 
-        System.Diagnostics.Process.Start("mailto:" & lnkEmail.Text)
+        OpenWithDesktop("mailto:" & lnkEmail.Text)
 
     End Sub
 

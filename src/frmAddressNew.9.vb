@@ -113,13 +113,7 @@ Partial Public Class frmAddressNew
         If Trim(txtEmail.Text) <> "" Then
             ' The email client opens before any logging question, so answering No or a failed log
             ' still leaves the message open.
-            ' Mono's shell execute does not reach the desktop's handler, so xdg-open is run for
-            ' the mailto: URL there.
-            If Environment.OSVersion.Platform = PlatformID.Unix Then
-                Process.Start("xdg-open", """mailto:" & txtEmail.Text & """")
-            Else
-                Process.Start("mailto:" & txtEmail.Text)
-            End If
+            OpenWithDesktop("mailto:" & txtEmail.Text)
 
             ' Log email
             '--------------------------------------------------------------------------
@@ -147,12 +141,7 @@ Partial Public Class frmAddressNew
     Private Sub btnWeb_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnWeb.Click
 
         If Trim(txtWeb.Text) <> "" And Trim(txtWeb.Text) <> "http://" Then
-            ' As for e-mail, xdg-open opens the page under Mono.
-            If Environment.OSVersion.Platform = PlatformID.Unix Then
-                Process.Start("xdg-open", """" & txtWeb.Text & """")
-            Else
-                Process.Start(txtWeb.Text)
-            End If
+            OpenWithDesktop(txtWeb.Text)
             Exit Sub
         End If
 

@@ -593,23 +593,15 @@ Public Class frmCatalogueNew
                     While myDr.Read
                         strURL = CStr(myDr("Link") & "")
                     End While
-                    ' Mono's shell execute does not reach the desktop's handler, so xdg-open is
-                    ' run for links and files there.
-                    If strURL <> "" And Environment.OSVersion.Platform = PlatformID.Unix Then
-                        System.Diagnostics.Process.Start("xdg-open", """" & strURL & """")
-                    ElseIf strURL <> "" Then
-                        System.Diagnostics.Process.Start(strURL)
+                    If strURL <> "" Then
+                        OpenWithDesktop(strURL)
                     End If
                 Else
                     If mstrRootBasePath <> "" AndAlso e.Node.FullPath <> "" Then
                         ' Removes the display root segment from FullPath. For example, "My
                         ' Note\Docs\a.txt" with base "C:\Data\" opens "C:\Data\Docs\a.txt".
                         Dim strTempPath As String = Mid(e.Node.FullPath, InStr(e.Node.FullPath, "\") + 1)
-                        If Environment.OSVersion.Platform = PlatformID.Unix Then
-                            Process.Start("xdg-open", """" & Replace(mstrRootBasePath & strTempPath, "\", "/") & """")
-                        Else
-                            Process.Start(mstrRootBasePath & strTempPath)
-                        End If
+                        OpenWithDesktop(mstrRootBasePath & strTempPath)
                     Else
                         MsgBox("Complete path is not available to open this file.", MsgBoxStyle.Information)
                     End If

@@ -215,13 +215,7 @@ Partial Public Class frmGroupEmail
 
             ' Drops the trailing "; " separator, so "a@x; b@y; " becomes "a@x; b@y".
             msbEmailAddress.Remove(msbEmailAddress.Length - 2, 2)
-            ' Mono's shell execute does not reach the desktop's handler, so xdg-open is run for
-            ' the mailto: URL there.
-            If Environment.OSVersion.Platform = PlatformID.Unix Then
-                Diagnostics.Process.Start("xdg-open", """mailto:" & msbEmailAddress.ToString & """")
-            Else
-                Diagnostics.Process.Start("mailto:" & msbEmailAddress.ToString)
-            End If
+            OpenWithDesktop("mailto:" & msbEmailAddress.ToString)
 
         Catch ex As Exception
             HandleException(ex, True)

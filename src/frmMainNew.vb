@@ -161,9 +161,10 @@ Partial Public Class frmMainNew
     Private Const CtrlMask As Byte = 8
     Private mblnJustDeleteThem As Boolean
     ''' <summary>
-    ''' Public and writable from outside this form. It stays False until something sets it.
+    ''' Public and writable from outside this form. It starts True, so Enter opens the current
+    ''' row; the password check clears it for the one Enter that closed its dialog.
     ''' </summary>
-    Public mblnAllowDoubleClick As Boolean
+    Public mblnAllowDoubleClick As Boolean = True
     Private movwOrganizer As OrganizerView
     Private mblnCurrentViewIsOrganizer As Boolean
     Private mblnOrganizerIsLoaded As Boolean

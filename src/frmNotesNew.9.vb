@@ -10,13 +10,7 @@ Partial Public Class frmNotesNew
         If Trim(txtEmail.Text) <> "" Then
             ' The mail client opens before the logging prompt, so answering No, or a failed log,
             ' still leaves the message open.
-            ' Mono's shell execute does not reach the desktop's handler, so xdg-open is run for
-            ' the mailto: URL there.
-            If Environment.OSVersion.Platform = PlatformID.Unix Then
-                Process.Start("xdg-open", """mailto:" & txtEmail.Text & """")
-            Else
-                Process.Start("mailto:" & txtEmail.Text)
-            End If
+            OpenWithDesktop("mailto:" & txtEmail.Text)
             'Check if the user wants to log Phone Calls and Emails
             If gobjSettings.LogEmails Then
                 ' The prompt appears only when logging is on; with asking off, every email opened
@@ -36,12 +30,7 @@ Partial Public Class frmNotesNew
 
     Private Sub btnWeb_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnWeb.Click
         If (Trim(txtWeb.Text) <> "") And (Trim(txtWeb.Text) <> "http://") Then
-            ' As for e-mail, xdg-open opens the page under Mono.
-            If Environment.OSVersion.Platform = PlatformID.Unix Then
-                Process.Start("xdg-open", """" & txtWeb.Text & """")
-            Else
-                Process.Start(txtWeb.Text)
-            End If
+            OpenWithDesktop(txtWeb.Text)
         End If
     End Sub
 

@@ -296,7 +296,7 @@ Public Class frmRegisterNew
     End Sub
 
     Private Sub lnkWeb_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lnkWeb.Click
-        Process.Start(lnkWeb.Text)
+        OpenWithDesktop(lnkWeb.Text)
     End Sub
 
     Private Sub btnHelp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnHelp.Click

@@ -363,23 +363,12 @@ Public Class frmSubContacts
     Private Sub btnEmail_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnEmail.Click
         ' Blank addresses are skipped. Otherwise the system mail handler gets a mailto: link.
         If Trim(txtEmail.Text) <> "" Then
-            ' Mono's shell execute does not reach the desktop's handler, so xdg-open is run for
-            ' the mailto: URL there.
-            If Environment.OSVersion.Platform = PlatformID.Unix Then
-                Process.Start("xdg-open", """mailto:" & txtEmail.Text & """")
-            Else
-                Process.Start("mailto:" & txtEmail.Text)
-            End If
+            OpenWithDesktop("mailto:" & txtEmail.Text)
         End If
     End Sub
     Private Sub btnWeb_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnWeb.Click
         If Trim(txtWeb.Text) <> "" And Trim(txtWeb.Text) <> "http://" Then
-            ' As for e-mail, xdg-open opens the page under Mono.
-            If Environment.OSVersion.Platform = PlatformID.Unix Then
-                Process.Start("xdg-open", """" & txtWeb.Text & """")
-            Else
-                Process.Start(txtWeb.Text)
-            End If
+            OpenWithDesktop(txtWeb.Text)
         End If
     End Sub
     Private Sub btnClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnClose.Click

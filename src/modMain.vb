@@ -672,6 +672,19 @@ Module modMain
         LastMeID = rdr.GetValue(0)
         rdr.Close()
     End Function
+
+    ''' <summary>
+    ''' Hands a web address, a mailto: link or a file to the desktop, as Process.Start does on
+    ''' Windows. Mono's shell execute does not reach the desktop's handler, so xdg-open is run for
+    ''' it there, with "/" between folders.
+    ''' </summary>
+    Public Sub OpenWithDesktop(ByVal strTarget As String)
+        If Environment.OSVersion.Platform = PlatformID.Unix Then
+            Process.Start("xdg-open", """" & Replace(strTarget, "\", "/") & """")
+        Else
+            Process.Start(strTarget)
+        End If
+    End Sub
 #End Region
 
 
