@@ -55,26 +55,6 @@ Public Class ContactWindowTests
         Return String.Join(",", names)
     End Function
 
-    ''' <summary>Runs action with a recording xdg-open first on PATH; returns what it was handed.</summary>
-    Private Shared Function Opened(ByVal action As Action) As String
-        Dim strFolder As String = IO.Path.Combine(IO.Path.GetTempPath(), "xdg-" & Guid.NewGuid().ToString("N"))
-        Dim strPath As String = Environment.GetEnvironmentVariable("PATH")
-        IO.Directory.CreateDirectory(strFolder)
-        IO.File.WriteAllText(IO.Path.Combine(strFolder, "xdg-open"), "#!/bin/sh" & vbLf & "echo ""$@"" >> """ & strFolder & "/opened""" & vbLf)
-        Process.Start("chmod", "+x " & strFolder & "/xdg-open").WaitForExit()
-        Environment.SetEnvironmentVariable("PATH", strFolder & ":" & strPath)
-        Try
-            action()
-            For i As Integer = 1 To 50
-                If IO.File.Exists(strFolder & "/opened") Then Exit For
-                Threading.Thread.Sleep(100)
-            Next
-            Return IO.File.ReadAllText(strFolder & "/opened").Trim()
-        Finally
-            Environment.SetEnvironmentVariable("PATH", strPath)
-        End Try
-    End Function
-
     ''' <summary>The main window on book 1 holding Adam, Mary and Steve.</summary>
     Private Shared Function OpenBook() As frmMainNew
         Dim frmMain As frmMainNew = OpenMainWindow()

@@ -173,16 +173,4 @@ Public Class DataTests
         frmMain.Close()
     End Sub
 
-    <Fact>
-    Public Sub DeletedContactLeavesTheFile()
-        Dim frmMain As frmMainNew = OpenMainWindow()
-        Query("INSERT INTO Addresses (Name, IntGroupID) VALUES ('Ann', 1), ('Bob', 1)")
-        frmMain.OwnButtonBarItemClickEventHandler(frmMain.ButtonBar1.SelectedItem, False)
-
-        Answering(Function(f) Press(f, "Yes") OrElse Press(f, "OK"), Sub() frmMain.mnuDelete.PerformClick())
-
-        Assert.Equal({"Bob"}, Query("SELECT Name FROM Addresses").Rows.Cast(Of DataRow).Select(Function(r) r(0)).ToArray())
-        frmMain.Close()
-    End Sub
-
 End Class

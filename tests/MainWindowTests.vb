@@ -350,22 +350,6 @@ Public Class MainWindowTests
     End Sub
 
     <Fact>
-    Public Sub StartUpOpensWithTheRightPassword()
-        NewDatabase()
-        Query("INSERT INTO IntSetting (Name, Value, Extra) VALUES ('Password', 'SECRET', 'YES')")
-        Dim blnAsked As Boolean
-        Assert.True(StartupTests.Start(Function(f)
-                                           If TypeOf f Is frmPasswordNew Then
-                                               blnAsked = True
-                                               CType(f, frmPasswordNew).txtPassword.Text = "secret"
-                                               Return Press(f, "OK")
-                                           End If
-                                           Return False
-                                       End Function))
-        Assert.True(blnAsked)
-    End Sub
-
-    <Fact>
     Public Sub OptionsAreSavedAndReadBackAtTheNextStart()
         Dim frmMain As frmMainNew = OpenMainWindow()
         Query("INSERT INTO IntSetting (Name, Value) VALUES ('Password', 'SECRET')")

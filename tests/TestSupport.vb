@@ -41,6 +41,26 @@ Module TestSupport
             .Invoke(target, New Object() {New MouseEventArgs(button, 1, x, y, 0)})
     End Sub
 
+    ''' <summary>Runs action with a recording xdg-open first on PATH; returns what it was handed.</summary>
+    Function Opened(ByVal action As Action) As String
+        Dim strFolder As String = IO.Path.Combine(IO.Path.GetTempPath(), "xdg-" & Guid.NewGuid().ToString("N"))
+        Dim strPath As String = Environment.GetEnvironmentVariable("PATH")
+        IO.Directory.CreateDirectory(strFolder)
+        IO.File.WriteAllText(IO.Path.Combine(strFolder, "xdg-open"), "#!/bin/sh" & vbLf & "echo ""$@"" >> """ & strFolder & "/opened""" & vbLf)
+        Process.Start("chmod", "+x " & strFolder & "/xdg-open").WaitForExit()
+        Environment.SetEnvironmentVariable("PATH", strFolder & ":" & strPath)
+        Try
+            action()
+            For i As Integer = 1 To 50
+                If IO.File.Exists(strFolder & "/opened") Then Exit For
+                Threading.Thread.Sleep(100)
+            Next
+            Return IO.File.ReadAllText(strFolder & "/opened").Trim()
+        Finally
+            Environment.SetEnvironmentVariable("PATH", strPath)
+        End Try
+    End Function
+
     ''' <summary>Reads the data file straight through SQLite, beside the program's own data access.</summary>
     Function Query(ByVal strSQL As String, ParamArray values() As Object) As DataTable
         Dim table As New DataTable

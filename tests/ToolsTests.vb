@@ -3,28 +3,6 @@
 ''' </summary>
 Public Class ToolsTests
 
-    ''' <summary>
-    ''' Puts a recording xdg-open first on PATH, so what is handed to the desktop is written to the
-    ''' returned file instead of being opened.
-    ''' </summary>
-    Private Shared Function RecordDesktop() As String
-        Dim strFolder As String = IO.Path.Combine(IO.Path.GetTempPath(), "filo-" & Guid.NewGuid().ToString("N"))
-        Dim strLog As String = IO.Path.Combine(strFolder, "opened.txt")
-        IO.Directory.CreateDirectory(strFolder)
-        IO.File.WriteAllText(IO.Path.Combine(strFolder, "xdg-open"), "#!/bin/sh" & vbLf & "echo ""$1"" >> '" & strLog & "'" & vbLf)
-        Process.Start("chmod", "+x " & IO.Path.Combine(strFolder, "xdg-open")).WaitForExit()
-        Environment.SetEnvironmentVariable("PATH", strFolder & ":" & Environment.GetEnvironmentVariable("PATH"))
-        Return strLog
-    End Function
-
-    Private Shared Function Opened(ByVal strLog As String) As String
-        For i As Integer = 1 To 50
-            If IO.File.Exists(strLog) Then Return IO.File.ReadAllText(strLog).TrimEnd()
-            Threading.Thread.Sleep(100)
-        Next
-        Return ""
-    End Function
-
     Private Shared Function OpenFind(ByVal frmMain As frmMainNew) As frmFindNew
         frmMain.mnuFind.PerformClick()
         Application.DoEvents()
@@ -184,14 +162,14 @@ Public Class ToolsTests
 
     <Fact>
     Public Sub FileCabinetOfAContactOpensAFileExportsAndDeletes()
-        Dim strLog As String = RecordDesktop()
         Dim frmMain As frmMainNew = OpenMainWindow()
         Query("INSERT INTO Addresses (MeID, Name, IntGroupID) VALUES (5, 'Holiday', 1)")
         Query("INSERT INTO IntCat_Contacts (ForeignKey, Name, Folder) VALUES (5, '/data/Holiday\', 1), (5, 'Day 1', 1), (5, 'Day 1\sea.jpg', 0), (5, 'list.txt', 0)")
         frmMain.OwnButtonBarItemClickEventHandler(frmMain.ButtonBar1.SelectedItem, False)
         Dim strExported As String = ""
         Dim strShown As String = ""
-        Dim seen As List(Of String) = Answering(Function(f)
+        Dim seen As List(Of String) = Nothing
+        Dim strOpened As String = Opened(Sub() seen = Answering(Function(f)
                                                     If TypeOf f Is frmCatalogueNew Then
                                                         With CType(f, frmCatalogueNew)
                                                             Dim root As TreeNode = .TView.Nodes(0)
@@ -203,10 +181,10 @@ Public Class ToolsTests
                                                         Return Press(f, "Delete")
                                                     End If
                                                     Return Press(f, "Yes") OrElse Press(f, "OK")
-                                                End Function, Sub() frmMain.mnuCMGridEX_Catalogue.PerformClick())
+                                                End Function, Sub() frmMain.mnuCMGridEX_Catalogue.PerformClick()))
 
         Assert.Equal("Day 1|list.txt", strShown)
-        Assert.Equal("/data/Holiday/Day 1/sea.jpg", Opened(strLog))
+        Assert.Equal("/data/Holiday/Day 1/sea.jpg", strOpened)
         Assert.Contains(vbTab & "sea.jpg", strExported)
         Assert.Contains(seen, Function(s) s.Contains("has been deleted"))
         Assert.Equal(0, Query("SELECT * FROM IntCat_Contacts").Rows.Count)
@@ -215,12 +193,11 @@ Public Class ToolsTests
 
     <Fact>
     Public Sub GroupEmailSavesMembersSendsAndLogs()
-        Dim strLog As String = RecordDesktop()
         Dim frmMain As frmMainNew = OpenMainWindow()
         Query("INSERT INTO Addresses (Name, Email, IntGroupID) VALUES ('Ann', 'ann@x.org', 1), ('Bob', 'bob@y.org', 1), ('Cy', '', 1)")
         gobjSettings.LogEmails = True
         gobjSettings.AskIfLogPhoneCallsAndEmails = False
-        Answering(Function(f)
+        Dim strOpened As String = Opened(Sub() Answering(Function(f)
                       If TypeOf f Is frmGroupEmail Then
                           With CType(f, frmGroupEmail)
                               .chkLstNames.SetItemChecked(0, True)
@@ -231,11 +208,11 @@ Public Class ToolsTests
                           Return Press(f, "Close")
                       End If
                       Return Press(f, "OK")
-                  End Function, Sub() frmMain.mnuGroupEmail.PerformClick())
+                  End Function, Sub() frmMain.mnuGroupEmail.PerformClick()))
 
         gobjSettings.LogEmails = False
         Assert.Equal({2, 1}, Query("SELECT ContactsID FROM GroupEmail_Contacts WHERE IntGroupItemID = 1 ORDER BY ContactsID DESC").Rows.Cast(Of DataRow).Select(Function(r) r(0)))
-        Assert.Equal("mailto:ann@x.org; bob@y.org", Opened(strLog))
+        Assert.Equal("mailto:ann@x.org; bob@y.org", strOpened)
         Assert.Equal({"Emailed at ann@x.org", "Emailed at bob@y.org"}, Query("SELECT Description FROM ActivityLog_Addresses WHERE Type = 'Email' ORDER BY ParentID").Rows.Cast(Of DataRow).Select(Function(r) r(0)))
         frmMain.Close()
     End Sub
