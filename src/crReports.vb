@@ -1,6 +1,7 @@
 ' The program's typed reports, printed and previewed by frmPrintNew. Each prints the rows of the
 ' table frmPrintNew gives it (References for notes, Addresses for contacts): the list reports
-' the main columns, one line per entry; the detailed reports every field of the entry.
+' the main columns, one line per entry; the detailed reports, on the same table, every field of
+' the entry.
 
 Public Class crNotes
     Inherits CrystalDecisions.CrystalReports.Engine.ReportClass
@@ -19,13 +20,7 @@ Public Class crNotes
 End Class
 
 Public Class crNotesDet
-    Inherits CrystalDecisions.CrystalReports.Engine.ReportClass
-
-    Protected Overrides ReadOnly Property TableName() As String
-        Get
-            Return "References"
-        End Get
-    End Property
+    Inherits crNotes
 
     Protected Overrides ReadOnly Property Columns() As String()
         Get
@@ -58,13 +53,7 @@ Public Class crContacts
 End Class
 
 Public Class crContactsDet
-    Inherits CrystalDecisions.CrystalReports.Engine.ReportClass
-
-    Protected Overrides ReadOnly Property TableName() As String
-        Get
-            Return "Addresses"
-        End Get
-    End Property
+    Inherits crContacts
 
     Protected Overrides ReadOnly Property Columns() As String()
         Get

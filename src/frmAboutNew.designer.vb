@@ -91,7 +91,7 @@ Partial Class frmAboutNew
 		Me.lblProductName.Name = "lblProductName"
 		Me.lblProductName.Size = New System.Drawing.Size(320, 26)
 		Me.lblProductName.TabIndex = 1
-		Me.lblProductName.Text = "FiLO XP"
+		Me.lblProductName.Text = gstrConstAppName
 		'
 		'lblVersion
 		'

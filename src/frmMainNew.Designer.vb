@@ -406,7 +406,7 @@ Partial Public Class frmMainNew
 		'mnuAbout
 		'
 		Me.mnuAbout.Index = 3
-		Me.mnuAbout.Text = "&About FiLO XP..."
+		Me.mnuAbout.Text = "&About " & gstrConstAppName & "..."
 		'
 		'CMenuGridEX
 		'
@@ -1096,7 +1096,7 @@ Partial Public Class frmMainNew
 		Me.Menu = Me.MainMenu1
 		Me.Name = "frmMainNew"
 		Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
-		Me.Text = "FiLO XP"
+		Me.Text = gstrConstAppName
 		Me.pnlTbar.ResumeLayout(False)
 		CType(Me.StatusBarPanel1, System.ComponentModel.ISupportInitialize).EndInit()
 		CType(Me.StatusBarPanel2, System.ComponentModel.ISupportInitialize).EndInit()

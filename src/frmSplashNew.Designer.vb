@@ -83,7 +83,7 @@ Partial Class frmSplashNew
         Me.lblProductName.Name = "lblProductName"
         Me.lblProductName.Size = New System.Drawing.Size(312, 26)
         Me.lblProductName.TabIndex = 1
-        Me.lblProductName.Text = "FiLO XP"
+        Me.lblProductName.Text = gstrConstAppName
         '
         'lblVersion
         '
@@ -198,7 +198,7 @@ Partial Class frmSplashNew
         Me.Name = "frmSplashNew"
         Me.ShowInTaskbar = False
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
-        Me.Text = "FiLO XP"
+        Me.Text = gstrConstAppName
         Me.Panel1.ResumeLayout(False)
         Me.ResumeLayout(False)
 

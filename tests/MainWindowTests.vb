@@ -17,8 +17,8 @@ Public Class MainWindowTests
     ''' <summary>Forgets the password and the registry values a test leaves behind.</summary>
     Public Sub Dispose() Implements IDisposable.Dispose
         gstrSysPassword = ""
-        Registry.CurrentUser.DeleteSubKeyTree("Software\Melvivik Systems\FiLO XP", False)
-        Registry.LocalMachine.DeleteSubKeyTree("Software\Melvivik Systems\FiLO XP", False)
+        Registry.CurrentUser.DeleteSubKeyTree(ProgramKey, False)
+        Registry.LocalMachine.DeleteSubKeyTree(ProgramKey, False)
         gobjSettings = New Settings
     End Sub
 
@@ -395,7 +395,7 @@ Public Class MainWindowTests
         NewDatabase()
         Dim strBeside As String = IO.Path.Combine(IO.Path.GetDirectoryName(GetType(frmMainNew).Assembly.Location), "Filo.dat")
         IO.File.Copy(gobjSettings.DataPath, strBeside, True)
-        Registry.CurrentUser.CreateSubKey("Software\Melvivik Systems\FiLO XP\Startup")
+        Registry.CurrentUser.CreateSubKey(ProgramKey & "\Startup")
         gobjSettings = New Settings
         fSplash = New frmSplashNew
         Dim seen As New List(Of String)
@@ -432,7 +432,7 @@ Public Class MainWindowTests
 
         Assert.Contains(seen, Function(s) s.Contains("you must restart"))
         Assert.False(frmMain.Visible)
-        Assert.Equal(strOther, Registry.CurrentUser.OpenSubKey("Software\Melvivik Systems\FiLO XP").GetValue("DataPath"))
+        Assert.Equal(strOther, Registry.CurrentUser.OpenSubKey(ProgramKey).GetValue("DataPath"))
     End Sub
 
     <Fact>

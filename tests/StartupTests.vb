@@ -14,7 +14,7 @@ Public Class StartupTests
     Friend Shared Function Start(ByVal answer As Func(Of Form, Boolean), Optional ByVal inspect As Action(Of frmMainNew) = Nothing) As Boolean
         Dim blnShown As Boolean
         fSplash = New frmSplashNew
-        Registry.CurrentUser.CreateSubKey("Software\Melvivik Systems\FiLO XP").SetValue("DataPath", gobjSettings.DataPath)
+        Registry.CurrentUser.CreateSubKey(ProgramKey).SetValue("DataPath", gobjSettings.DataPath)
         Answering(Function(f)
                       ' The main window is in front once no dialog of its start is open any more.
                       If TypeOf f Is frmMainNew Then

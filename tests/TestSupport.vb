@@ -4,6 +4,9 @@
 ''' </summary>
 Module TestSupport
 
+    ''' <summary>The registry key the program keeps its settings under.</summary>
+    Public Const ProgramKey As String = "Software\Melvivik Systems\FiLO XP"
+
     Function NewDatabase() As String
         Dim strFolder As String = IO.Path.Combine(IO.Path.GetTempPath(), "filo-" & Guid.NewGuid().ToString("N"))
         Dim strFile As String = IO.Path.Combine(strFolder, "Filo.dat")
