@@ -186,10 +186,16 @@ Public Class frmDeleteBookNew
 
 			grpBook = frmMainForm.ButtonBar1.Groups(strPrefix & "GRP" & strGroupID)
 			grpBook.Items.Remove(grpBook.Items(strPrefix & "-" & intMeID))
-			' The grid must not go on showing the deleted book: the first book of its group opens.
-			If Trim(frmMainForm.lblCaption.Tag) = strPrefix & "-" & intMeID And grpBook.Items.Count > 0 Then
-				frmMainForm.ButtonBar1.SelectedItem = grpBook.Items(0)
-				frmMainForm.OwnButtonBarItemClickEventHandler(grpBook.Items(0), True)
+			' The grid must not go on showing the deleted book: the first book of its group opens, or
+			' the grid is emptied when the group has none left.
+			If Trim(frmMainForm.lblCaption.Tag) = strPrefix & "-" & intMeID Then
+				If grpBook.Items.Count > 0 Then
+					frmMainForm.ButtonBar1.SelectedItem = grpBook.Items(0)
+					frmMainForm.OwnButtonBarItemClickEventHandler(grpBook.Items(0), True)
+				Else
+					frmMainForm.GridEX1.SetDataBinding(New DataTable, "")
+					frmMainForm.lblCaption.Text = ""
+				End If
 			End If
 
 			cboBook.Items.Remove(cboBook.SelectedItem)

@@ -485,8 +485,12 @@ Partial Public Class frmMainNew
                 cmdData = New OleDbCommand("UPDATE [IntGroupItem] SET [ItemName] = ? WHERE [MeID] = ?", conData)
                 cmdData.Parameters.AddWithValue("ItemName", frmInput.txtInput.Text)
                 cmdData.Parameters.AddWithValue("MeID", CInt(Mid(mLIElement.Key, 5)))
+                ' The open book's caption and window title follow its new name.
+                If mLIElement Is abrListItem Then
+                    lblCaption.Text = " " & frmInput.txtInput.Text
+                    Me.Text = Replace(Me.Text, mLIElement.Text, frmInput.txtInput.Text)
+                End If
                 mLIElement.Text = frmInput.txtInput.Text
-                If mLIElement Is abrListItem Then lblCaption.Text = " " & mLIElement.Text
             End If
             conData.Open()
             cmdData.ExecuteNonQuery()

@@ -107,6 +107,7 @@ Public Class MainWindowTests
         Assert.Equal("Clients", Query("SELECT ItemName FROM IntGroupItem WHERE MeID = 1").Rows(0)(0))
         Assert.Equal("Clients", itmBook.Text)
         Assert.Equal("Clients", Trim(frmMain.lblCaption.Text))
+        Assert.Equal("Clients - Contacts", frmMain.Text)
         Assert.Equal("Journal", Query("SELECT GroupName FROM IntGroup WHERE MeID = 2").Rows(0)(0))
         Assert.Equal("Contacts", Query("SELECT GroupName FROM IntGroup WHERE MeID = 1").Rows(0)(0))
         Assert.Equal("Journal", frmMain.ButtonBar1.Groups("NOTGRP2").Text)
@@ -196,6 +197,23 @@ Public Class MainWindowTests
         Assert.Equal(0, Query("SELECT * FROM Addresses WHERE IntGroupID = 3").Rows.Count)
         Assert.Equal(1, Query("SELECT * FROM Addresses WHERE IntGroupID = 1").Rows.Count)
         Assert.Null(frmMain.ButtonBar1.Groups("ADDGRP1").Items("ADD-3"))
+        frmMain.Close()
+    End Sub
+
+    <Fact>
+    Public Sub DeletingTheOpenBookThatIsLastInItsGroupEmptiesTheGrid()
+        Dim frmMain As frmMainNew = OpenMainWindow()
+        Query("INSERT INTO Addresses (IntGroupID, Name) VALUES (1, 'Ann')")
+        frmMain.OwnButtonBarItemClickEventHandler(frmMain.ButtonBar1.SelectedItem, False)
+        Dim frmDelete As New frmDeleteBookNew
+        frmDelete.FormMainInstance = frmMain
+        frmDelete.Show()
+
+        Answering(Function(f) Press(f, "Yes"), Sub() frmDelete.cmdDelete.PerformClick())
+
+        Assert.Equal(0, frmMain.GridEX1.RowCount)
+        Assert.Equal("", frmMain.lblCaption.Text)
+        frmDelete.Close()
         frmMain.Close()
     End Sub
 
