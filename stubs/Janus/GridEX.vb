@@ -59,18 +59,6 @@ Namespace Janus.Windows.GridEX
 
     Public Class ColumnActionEventArgs
         Inherits EventArgs
-
-        Private mColumn As GridEXColumn
-
-        Public Sub New(ByVal column As GridEXColumn)
-            mColumn = column
-        End Sub
-
-        Public ReadOnly Property Column() As GridEXColumn
-            Get
-                Return mColumn
-            End Get
-        End Property
     End Class
 
     Public Class GroupsChangedEventArgs
@@ -236,12 +224,6 @@ Namespace Janus.Windows.GridEX
         Default Public ReadOnly Property Item(ByVal index As Integer) As GridEXCell
             Get
                 Return mCells(index)
-            End Get
-        End Property
-
-        Public ReadOnly Property Count() As Integer
-            Get
-                Return mCells.Count
             End Get
         End Property
     End Class
@@ -605,7 +587,7 @@ Namespace Janus.Windows.GridEX
             MyBase.OnCellEndEdit(e)
             mRowEdited = True
             If mRoot IsNot Nothing AndAlso e.ColumnIndex >= 0 AndAlso e.ColumnIndex < mRoot.Columns.Count Then
-                RaiseEvent CellEdited(Me, New ColumnActionEventArgs(mRoot.Columns(e.ColumnIndex)))
+                RaiseEvent CellEdited(Me, New ColumnActionEventArgs())
             End If
         End Sub
 

@@ -115,22 +115,12 @@ Namespace Janus.Windows.Schedule
 
     Public Class AppointmentCancelEventArgs
         Inherits CancelEventArgs
-        Private mApp As ScheduleAppointment
-        Public Sub New(ByVal app As ScheduleAppointment)
-            mApp = app
-        End Sub
-        Public ReadOnly Property Appointment() As ScheduleAppointment
-            Get
-                Return mApp
-            End Get
-        End Property
     End Class
 
     Public Class AddAppointmentEventArgs
         Inherits AppointmentCancelEventArgs
         Private mAction As AddAction
-        Public Sub New(ByVal app As ScheduleAppointment, ByVal action As AddAction)
-            MyBase.New(app)
+        Public Sub New(ByVal action As AddAction)
             mAction = action
         End Sub
         Public ReadOnly Property AddAction() As AddAction
@@ -716,7 +706,7 @@ Namespace Janus.Windows.Schedule
 
         Friend Sub RemoveAppointment(ByVal app As ScheduleAppointment)
             If Not mApps.List.Contains(app) Then Return
-            Dim e As New AppointmentCancelEventArgs(app)
+            Dim e As New AppointmentCancelEventArgs()
             RaiseEvent RemovingAppointment(Me, e)
             If e.Cancel Then Return
             mApps.List.Remove(app)
@@ -1067,7 +1057,7 @@ Namespace Janus.Windows.Schedule
             Focus()
             If Not commit OrElse text = "" Then Return
             Dim app As New ScheduleAppointment(mSelStart, mSelEnd, text)
-            Dim e As New AddAppointmentEventArgs(app, AddAction.[New])
+            Dim e As New AddAppointmentEventArgs(AddAction.[New])
             RaiseEvent AddingAppointment(Me, e)
             If e.Cancel Then Return
             For Each other As ScheduleAppointment In Appointments.List
