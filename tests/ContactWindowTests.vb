@@ -9,30 +9,6 @@ Public Class ContactWindowTests
         Return CInt(Query("SELECT Max(MeID) FROM Addresses").Rows(0)(0))
     End Function
 
-    ''' <summary>Clicks a book in the button bar with the mouse, as a user opens it.</summary>
-    Private Shared Sub ClickBook(ByVal frmMain As frmMainNew, ByVal strKey As String)
-        For y As Integer = 0 To frmMain.ButtonBar1.ClientSize.Height Step 4
-            Dim itm As Janus.Windows.ButtonBar.ButtonBarItem = frmMain.ButtonBar1.GetItemFromPoint(New Drawing.Point(10, y))
-            If itm IsNot Nothing AndAlso itm.Key = strKey Then
-                Raise(frmMain.ButtonBar1, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, 10, y, 0))
-                Raise(frmMain.ButtonBar1, "OnMouseUp", New MouseEventArgs(MouseButtons.Left, 1, 10, y, 0))
-                Exit Sub
-            End If
-        Next
-        Throw New InvalidOperationException("No book " & strKey & " in the button bar")
-    End Sub
-
-    ''' <summary>Calls a control's protected On... method, as the control itself does on an input.</summary>
-    Private Shared Sub Raise(ByVal target As Object, ByVal strMethod As String, ByVal args As EventArgs)
-        target.GetType().GetMethod(strMethod, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance,
-                                   Nothing, New Type() {args.GetType()}, Nothing).Invoke(target, New Object() {args})
-    End Sub
-
-    ''' <summary>Clicks a toolbar button.</summary>
-    Private Shared Sub ClickButton(ByVal bar As ToolBar, ByVal button As ToolBarButton)
-        Raise(bar, "OnButtonClick", New ToolBarButtonClickEventArgs(button))
-    End Sub
-
     ''' <summary>Types text into a box: a key press, then the text.</summary>
     Private Shared Sub TypeInto(ByVal box As TextBoxBase, ByVal strText As String)
         box.Focus()
@@ -61,7 +37,7 @@ Public Class ContactWindowTests
         AddContact("Steve", "333")
         AddContact("Adam", "111", "adam@example.com")
         AddContact("Mary", "222")
-        ClickBook(frmMain, "ADD-1")
+        ClickBook(frmMain, frmMain.ButtonBar1.Groups("ADDGRP1").Items("ADD-1"))
         Return frmMain
     End Function
 
@@ -81,7 +57,7 @@ Public Class ContactWindowTests
         AddContact("Adam")
         Query("INSERT INTO Addresses (Name, IntGroupID) VALUES ('Other book', 9)")
         Assert.Equal("", GridNames(frmMain))
-        ClickBook(frmMain, "ADD-1")
+        ClickBook(frmMain, frmMain.ButtonBar1.Groups("ADDGRP1").Items("ADD-1"))
         Assert.Equal("Adam,Zoe", GridNames(frmMain))
         Assert.Equal("2 Item(s)", frmMain.StatusBar1.Panels(1).Text)
         frmMain.Close()
@@ -191,7 +167,7 @@ Public Class ContactWindowTests
         frmMain.cmdABC_KL.PerformClick()
         Assert.Equal("Steve", CurrentName(frmMain))
         AddContact("Lucy")
-        ClickBook(frmMain, "ADD-1")
+        ClickBook(frmMain, frmMain.ButtonBar1.Groups("ADDGRP1").Items("ADD-1"))
         frmMain.cmdABC_KL.PerformClick()
         Assert.Equal("Lucy", CurrentName(frmMain))
         Raise(frmMain.GridEX1, "OnKeyPress", New KeyPressEventArgs("m"c))
@@ -219,7 +195,7 @@ Public Class ContactWindowTests
         frmMain.AddGroups()
         frmMain.AddGroupListItems()
         frmMain.ButtonBar1.SelectedGroup = frmMain.ButtonBar1.Groups(0)
-        ClickBook(frmMain, "ADD-1")
+        ClickBook(frmMain, frmMain.ButtonBar1.Groups("ADDGRP1").Items("ADD-1"))
     End Sub
 
     <Fact>

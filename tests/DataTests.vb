@@ -8,11 +8,6 @@ Imports System.Threading
 ''' </summary>
 Public Class DataTests
 
-    Private Shared Sub Click(ByVal bar As ToolBar, ByVal tag As String)
-        GetType(ToolBar).GetMethod("OnButtonClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance) _
-            .Invoke(bar, New Object() {New ToolBarButtonClickEventArgs(bar.Buttons.Cast(Of ToolBarButton).First(Function(b) tag.Equals(b.Tag)))})
-    End Sub
-
     Private Shared Function Reopened(ByVal frmMain As frmMainNew, ByVal column As String) As Object
         frmMain.OwnButtonBarItemClickEventHandler(frmMain.ButtonBar1.SelectedItem, False)
         Return frmMain.GridEX1.GetValue(frmMain.GridEX1.RootTable.Columns(column))
@@ -58,7 +53,7 @@ Public Class DataTests
         frmMain.mnuNew.PerformClick()
         Dim frmContact As frmAddressNew = Application.OpenForms.OfType(Of frmAddressNew).Single()
         frmContact.txtName.Text = "O'Hara | Sons"
-        Click(frmContact.ToolBar1, "SaveClose")
+        ClickButton(frmContact.ToolBar1, "SaveClose")
 
         Assert.Equal("O'Hara | Sons", Query("SELECT Name FROM Addresses").Rows(0)(0))
         Assert.Equal("O'Hara | Sons", Reopened(frmMain, "Name"))
@@ -75,7 +70,7 @@ Public Class DataTests
         Dim frmNote As frmNotesNew = Application.OpenForms.OfType(Of frmNotesNew).Single()
         frmNote.txtTitle.Text = "Tom's | list"
         frmNote.jccDate.Value = New Date(2026, 4, 3)
-        Click(frmNote.ToolBar1, "SaveClose")
+        ClickButton(frmNote.ToolBar1, "SaveClose")
 
         Assert.Equal("Tom's | list", Reopened(frmMain, "Title"))
         Assert.Equal(New Date(2026, 4, 3), Reopened(frmMain, "Date"))

@@ -22,27 +22,10 @@ Public Class MainWindowTests
         gobjSettings = New Settings
     End Sub
 
-    ''' <summary>A point of the book bar where the given item or group header lies.</summary>
-    Private Shared Function PointOf(ByVal bar As ButtonBar, ByVal target As Object) As Point
-        For y As Integer = 0 To bar.ClientSize.Height - 1
-            Dim p As New Point(10, y)
-            If bar.GetItemFromPoint(p) Is target OrElse bar.GetGroupFromPoint(p) Is target Then Return New Point(10, y + 5)
-        Next
-        Throw New InvalidOperationException("not on the bar")
-    End Function
-
     ''' <summary>Presses the right mouse button on an item or group header of the book bar.</summary>
     Private Shared Sub RightClick(ByVal frmMain As frmMainNew, ByVal target As Object)
         Dim p As Point = PointOf(frmMain.ButtonBar1, target)
         MouseDownOn(frmMain.ButtonBar1, MouseButtons.Right, p.X, p.Y)
-    End Sub
-
-    ''' <summary>Clicks a book on the book bar with the left button, press and release.</summary>
-    Private Shared Sub ClickBook(ByVal frmMain As frmMainNew, ByVal item As ButtonBarItem)
-        Dim p As Point = PointOf(frmMain.ButtonBar1, item)
-        MouseDownOn(frmMain.ButtonBar1, MouseButtons.Left, p.X, p.Y)
-        GetType(Control).GetMethod("OnMouseUp", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance) _
-            .Invoke(frmMain.ButtonBar1, New Object() {New MouseEventArgs(MouseButtons.Left, 1, p.X, p.Y, 0)})
     End Sub
 
     <Fact>
@@ -510,12 +493,8 @@ Public Class MainWindowTests
     <Fact>
     Public Sub ViewButtonsSwitchTheGrid()
         Dim frmMain As frmMainNew = OpenMainWindow()
-        Dim ClickButton = Sub(btn As ToolBarButton)
-                              GetType(ToolBar).GetMethod("OnButtonClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance) _
-                                  .Invoke(frmMain.ToolBar, New Object() {New ToolBarButtonClickEventArgs(btn)})
-                          End Sub
 
-        ClickButton(frmMain.tbrBtnViewList)
+        ClickButton(frmMain.ToolBar, frmMain.tbrBtnViewList)
         Assert.Equal(Janus.Windows.GridEX.View.TableView, frmMain.GridEX1.View)
         Assert.True(frmMain.mnuList.Checked)
         frmMain.mnuCard.PerformClick()

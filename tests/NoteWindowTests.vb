@@ -26,16 +26,9 @@ Public Class NoteWindowTests
         Return Application.OpenForms.OfType(Of frmNotesNew).Last()
     End Function
 
-    ''' <summary>Clicks the toolbar button with this tag.</summary>
-    Private Shared Sub Click(ByVal bar As ToolBar, ByVal strTag As String)
-        Dim btn As ToolBarButton = bar.Buttons.Cast(Of ToolBarButton).First(Function(b) CStr(b.Tag) = strTag)
-        GetType(ToolBar).GetMethod("OnButtonClick", BindingFlags.NonPublic Or BindingFlags.Instance) _
-            .Invoke(bar, New Object() {New ToolBarButtonClickEventArgs(btn)})
-    End Sub
-
     ''' <summary>Posts a click of the toolbar button, for a window answered inside Answering.</summary>
     Private Shared Function Posted(ByVal bar As ToolBar, ByVal strTag As String) As Boolean
-        bar.BeginInvoke(New MethodInvoker(Sub() Click(bar, strTag)))
+        bar.BeginInvoke(New MethodInvoker(Sub() ClickButton(bar, strTag)))
         Return True
     End Function
 
@@ -73,7 +66,7 @@ Public Class NoteWindowTests
         Assert.Equal("New Note", frmNote.Text)
         Type(frmNote.txtTitle, "Gamma")
         Type(frmNote.txtExFld1, "B4")
-        Click(frmNote.ToolBar1, "SaveClose")
+        ClickButton(frmNote.ToolBar1, "SaveClose")
 
         Assert.False(frmNote.Visible)
         Assert.Equal("Gamma", Titles(frmMain))
@@ -92,9 +85,9 @@ Public Class NoteWindowTests
         Type(frmNote.txtTitle, "Alpha revised")
         Type(frmNote.txtNotes, "Hello world")
         frmNote.txtNotes.Select(0, 5)
-        Click(frmNote.tbarFormatting, "Bold")
+        ClickButton(frmNote.tbarFormatting, "Bold")
         Assert.True(frmNote.btnBold.Pushed)
-        Click(frmNote.ToolBar1, "SaveClose")
+        ClickButton(frmNote.ToolBar1, "SaveClose")
 
         Assert.Equal("Alpha revised", Titles(frmMain))
         Assert.Equal("Alpha revised", Query("SELECT Title FROM [References]").Rows(0)(0))
@@ -137,9 +130,9 @@ Public Class NoteWindowTests
         Dim frmMain As frmMainNew = OpenNotebook("Alpha", "Beta", "Gamma")
         Dim frmNote As frmNotesNew = OpenNote(frmMain)
         Dim shown As New List(Of String)
-        Click(frmNote.ToolBar1, "Down") : shown.Add(frmNote.txtTitle.Text)
+        ClickButton(frmNote.ToolBar1, "Down") : shown.Add(frmNote.txtTitle.Text)
         frmNote.mnuCMDown_Last.PerformClick() : shown.Add(frmNote.txtTitle.Text)
-        Click(frmNote.ToolBar1, "Up") : shown.Add(frmNote.txtTitle.Text)
+        ClickButton(frmNote.ToolBar1, "Up") : shown.Add(frmNote.txtTitle.Text)
         frmNote.mnuCMUp_First.PerformClick() : shown.Add(frmNote.txtTitle.Text)
         frmNote.mnuCMDown_Next.PerformClick() : shown.Add(frmNote.txtTitle.Text)
         frmNote.mnuCMUp_Previous.PerformClick() : shown.Add(frmNote.txtTitle.Text)
@@ -259,7 +252,7 @@ Public Class NoteWindowTests
                       If Not TypeOf f Is frmLog Then Return False
                       Type(CType(f, frmLog).txtDesc, "Ordered")
                       Return Posted(CType(f, frmLog).tbrMain, "SaveClose")
-                  End Function, Sub() Click(frmNote.tbrLog, "Add"))
+                  End Function, Sub() ClickButton(frmNote.tbrLog, "Add"))
         Assert.Equal(1, frmNote.GridLog.RecordCount)
         Assert.Equal("Ordered", Query("SELECT Description FROM ActivityLog_References WHERE ParentID = 1 AND Type = 'Log'").Rows(0)(0))
 
@@ -269,12 +262,12 @@ Public Class NoteWindowTests
                       strShown = CType(f, frmLog).txtDesc.Text
                       Type(CType(f, frmLog).txtDesc, "Delivered")
                       Return Posted(CType(f, frmLog).tbrMain, "SaveClose")
-                  End Function, Sub() Click(frmNote.tbrLog, "Open"))
+                  End Function, Sub() ClickButton(frmNote.tbrLog, "Open"))
         Assert.Equal("Ordered", strShown)
         Assert.Equal("Delivered", frmNote.GridLog.GetValue(frmNote.GridLog.RootTable.Columns("Description")))
         Assert.Equal("Delivered", Query("SELECT Description FROM ActivityLog_References").Rows(0)(0))
 
-        Answering(Function(f) Press(f, "Yes"), Sub() Click(frmNote.tbrLog, "Delete"))
+        Answering(Function(f) Press(f, "Yes"), Sub() ClickButton(frmNote.tbrLog, "Delete"))
         Assert.Equal(0, frmNote.GridLog.RecordCount)
         Assert.Equal(0, Query("SELECT * FROM ActivityLog_References").Rows.Count)
         frmNote.Close()
@@ -300,11 +293,11 @@ Public Class NoteWindowTests
                                          If Not TypeOf f Is frmLog Then Return False
                                          Dim frm As frmLog = CType(f, frmLog)
                                          shown.Add(frm.txtDesc.Text)
-                                         Click(frm.tbrMain, "Up") : shown.Add(frm.txtDesc.Text)
-                                         Click(frm.tbrMain, "Down") : shown.Add(frm.txtDesc.Text)
-                                         Click(frm.tbrMain, "Down") : shown.Add(frm.txtDesc.Text)
+                                         ClickButton(frm.tbrMain, "Up") : shown.Add(frm.txtDesc.Text)
+                                         ClickButton(frm.tbrMain, "Down") : shown.Add(frm.txtDesc.Text)
+                                         ClickButton(frm.tbrMain, "Down") : shown.Add(frm.txtDesc.Text)
                                          Return Posted(frm.tbrMain, "Close")
-                                     End Function, Sub() Click(frmNote.tbrLog, "Open"))
+                                     End Function, Sub() ClickButton(frmNote.tbrLog, "Open"))
                            Assert.Equal({"B", "A", "B", "C"}, shown)
                        End Sub)
     End Sub
@@ -316,7 +309,7 @@ Public Class NoteWindowTests
                                                                        If Not TypeOf f Is frmLog Then Return Press(f, "Yes")
                                                                        Type(CType(f, frmLog).txtDesc, "A2")
                                                                        Return Posted(CType(f, frmLog).tbrMain, "Close")
-                                                                   End Function, Sub() Click(frmNote.tbrLog, "Open"))
+                                                                   End Function, Sub() ClickButton(frmNote.tbrLog, "Open"))
                            Assert.Contains(seen, Function(s) s.Contains("save the changes"))
                            Assert.Equal("A2", Query("SELECT Description FROM ActivityLog_References ORDER BY DateTime").Rows(0)(0))
                            Assert.Equal("A2", frmNote.GridLog.GetValue(frmNote.GridLog.RootTable.Columns("Description")))
@@ -372,7 +365,7 @@ Public Class NoteWindowTests
                       If Not TypeOf f Is frmLog Then Return False
                       Type(CType(f, frmLog).txtDesc, "Met")
                       Return Posted(CType(f, frmLog).tbrMain, "SaveClose")
-                  End Function, Sub() Click(frmContact.tbrLog, "Add"))
+                  End Function, Sub() ClickButton(frmContact.tbrLog, "Add"))
         Assert.Equal(1, frmContact.GridLog.RecordCount)
         Assert.Equal("Met", Query("SELECT Description FROM ActivityLog_Addresses WHERE ParentID = 1").Rows(0)(0))
         frmContact.Close()

@@ -42,14 +42,9 @@ Public Class OrganizerTests
         Throw New ArgumentException(key)
     End Sub
 
-    Private Sub Raise(ByVal target As Object, ByVal method As String, ByVal e As EventArgs)
-        target.GetType().GetMethod(method, BindingFlags.NonPublic Or BindingFlags.Instance, Nothing, New Type() {e.GetType()}, Nothing).Invoke(target, New Object() {e})
-    End Sub
-
     ''' <summary>Clicks the tool bar button with this tag; posted, as a click is.</summary>
     Private Sub ToolBarClick(ByVal bar As ToolBar, ByVal tag As String)
-        Dim button As ToolBarButton = bar.Buttons.Cast(Of ToolBarButton)().First(Function(b) CStr(b.Tag) = tag)
-        bar.BeginInvoke(New MethodInvoker(Sub() Raise(bar, "OnButtonClick", New ToolBarButtonClickEventArgs(button))))
+        bar.BeginInvoke(New MethodInvoker(Sub() ClickButton(bar, tag)))
     End Sub
 
     ''' <summary>Lets events run until the condition holds, for up to the given seconds.</summary>
@@ -191,7 +186,7 @@ Public Class OrganizerTests
         Dim started As Date = Now.AddSeconds(-1)
 
         SideBar(view, "Print")
-        Assert.True(WaitFor(Function() PrintedText(started).Contains(tag), 20))
+        Assert.True(WaitFor(Function() PrintedTexts(started).Any(Function(text) text.Contains(tag)), 20))
 
         view.CM_Org_PrintPreview.PerformClick()
         Dim frmPreview As frmPrintPreview = OpenForm(Of frmPrintPreview)()
@@ -201,22 +196,6 @@ Public Class OrganizerTests
         Assert.True(WaitFor(Function() frmPreview.IsDisposed AndAlso frmMain.Visible, 5))
         frmMain.Close()
     End Sub
-
-    ''' <summary>The text of the PDFs printed since started.</summary>
-    Private Function PrintedText(ByVal started As Date) As String
-        Dim text As String = ""
-        If Not IO.Directory.Exists("/root/PDF") Then Return text
-        For Each file As String In IO.Directory.GetFiles("/root/PDF", "*.pdf")
-            If IO.File.GetLastWriteTime(file) >= started Then
-                Dim info As New ProcessStartInfo("pdftotext", "-q """ & file & """ -") With {.UseShellExecute = False, .RedirectStandardOutput = True}
-                Using proc As Process = Process.Start(info)
-                    text &= proc.StandardOutput.ReadToEnd()
-                    proc.WaitForExit()
-                End Using
-            End If
-        Next
-        Return text
-    End Function
 
     <Fact>
     Public Sub ReminderShowsWhenDueAndDismissIsKept()

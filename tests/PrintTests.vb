@@ -11,37 +11,16 @@ Public Class PrintTests
     End Function
 
     ''' <summary>
-    ''' The text of the PDF printed that holds tag, waiting for it to land in ~/PDF of the user
-    ''' (found in the password file, as the tests run with a home of their own).
+    ''' The text of the PDF printed that holds tag, waiting for it to land.
     ''' </summary>
     Private Shared Function Printed(ByVal tag As String) As String
-        Dim folder As String = IO.Path.Combine(IO.File.ReadAllLines("/etc/passwd").Select(Function(l) l.Split(":"c)).First(Function(p) p(0) = Environment.UserName)(5), "PDF")
         Dim since As Date = Now.AddMinutes(-1)
         For i As Integer = 1 To 60
-            If IO.Directory.Exists(folder) Then
-                For Each file As String In IO.Directory.GetFiles(folder, "*.pdf")
-                    If IO.File.GetLastWriteTime(file) < since Then Continue For
-                    Dim info As New ProcessStartInfo("pdftotext", "-layout """ & file & """ -") With {.UseShellExecute = False, .RedirectStandardOutput = True}
-                    Using proc As Process = Process.Start(info)
-                        Dim text As String = proc.StandardOutput.ReadToEnd()
-                        proc.WaitForExit()
-                        If text.Contains(tag) Then Return text
-                    End Using
-                Next
-            End If
+            Dim text As String = PrintedTexts(since).FirstOrDefault(Function(t) t.Contains(tag))
+            If text IsNot Nothing Then Return text
             Threading.Thread.Sleep(500)
         Next
         Return ""
-    End Function
-
-    ''' <summary>Clicks a toolbar button as the user does, raising the toolbar's ButtonClick.</summary>
-    Private Shared Sub Click(ByVal bar As ToolBar, ByVal button As ToolBarButton)
-        GetType(ToolBar).GetMethod("OnButtonClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance) _
-            .Invoke(bar, New Object() {New ToolBarButtonClickEventArgs(button)})
-    End Sub
-
-    Private Shared Function ButtonTagged(ByVal bar As ToolBar, ByVal tag As String) As ToolBarButton
-        Return bar.Buttons.Cast(Of ToolBarButton).First(Function(b) tag.Equals(b.Tag))
     End Function
 
     ''' <summary>The rows the preview shows, one text per row, its cells joined by "|".</summary>
@@ -94,11 +73,11 @@ Public Class PrintTests
                           rows = Shown(CType(f, frmPrntViewer))
                           caption = f.Text
                           blnMainHidden = Not frmMain.Visible
-                          Click(CType(f, frmPrntViewer).tbrMain, CType(f, frmPrntViewer).TbarBtnClose)
+                          ClickButton(CType(f, frmPrntViewer).tbrMain, CType(f, frmPrntViewer).TbarBtnClose)
                           Return True
                       End If
                       Return False
-                  End Function, Sub() Click(frmMain.ToolBar, frmMain.ToolBar.Buttons(4)))
+                  End Function, Sub() ClickButton(frmMain.ToolBar, frmMain.ToolBar.Buttons(4)))
 
         Assert.Equal({"Ann " & tag & "|555-0102|||", "Bob " & tag & "|555-0101|||", "Cy " & tag & "|555-0103|||"}, rows)
         Assert.Equal("Print Preview - Address Book", caption)
@@ -119,7 +98,7 @@ Public Class PrintTests
                       CType(f, frmPrintNew).optPrint_0.Checked = True
                       CType(f, frmPrintNew).chkDetail.Checked = True
                       Return Press(f, "Print")
-                  End Function, Sub() Click(frmContact.ToolBar1, ButtonTagged(frmContact.ToolBar1, "Print")))
+                  End Function, Sub() ClickButton(frmContact.ToolBar1, "Print"))
 
         Dim text As String = Printed(tag)
         Assert.Contains("Name: Ann " & tag, text)
@@ -153,11 +132,11 @@ Public Class PrintTests
                           Return Press(f, "Preview")
                       ElseIf TypeOf f Is frmPrntViewer Then
                           rows = Shown(CType(f, frmPrntViewer))
-                          Click(CType(f, frmPrntViewer).tbrMain, CType(f, frmPrntViewer).TbarBtnPrint)
+                          ClickButton(CType(f, frmPrntViewer).tbrMain, CType(f, frmPrntViewer).TbarBtnPrint)
                           Return True
                       End If
                       Return False
-                  End Function, Sub() Click(frmNote.ToolBar1, ButtonTagged(frmNote.ToolBar1, "Print")))
+                  End Function, Sub() ClickButton(frmNote.ToolBar1, "Print"))
 
         Assert.Equal("&Current Notebook", caption)
         Assert.Single(rows)
@@ -187,24 +166,24 @@ Public Class PrintTests
                       If TypeOf f Is frmPrntViewer Then
                           Dim viewer As frmPrntViewer = CType(f, frmPrntViewer)
                           Dim grid As DataGridView = viewer.crvPrintViewer.Controls.OfType(Of DataGridView).Single()
-                          Click(viewer.tbrMain, viewer.TbarBtnNextPage)
+                          ClickButton(viewer.tbrMain, viewer.TbarBtnNextPage)
                           rowAfterNext = grid.CurrentCell.RowIndex
-                          Click(viewer.tbrMain, viewer.TbarBtnPreviousPage)
+                          ClickButton(viewer.tbrMain, viewer.TbarBtnPreviousPage)
                           rowAfterPrevious = grid.CurrentCell.RowIndex
                           ' Zoom goes from the page width to the columns' own widths, and back.
                           For i As Integer = 1 To 3
                               Application.DoEvents()
                               widths.Add(grid.Columns.Cast(Of DataGridViewColumn).Sum(Function(c) c.Width))
-                              If i < 3 Then Click(viewer.tbrMain, viewer.TbarBtnZoom)
+                              If i < 3 Then ClickButton(viewer.tbrMain, viewer.TbarBtnZoom)
                           Next
-                          viewer.BeginInvoke(New MethodInvoker(Sub() Click(viewer.tbrMain, viewer.TbarBtnExport)))
+                          viewer.BeginInvoke(New MethodInvoker(Sub() ClickButton(viewer.tbrMain, viewer.TbarBtnExport)))
                           Return True
                       End If
                       If f.Text = "Save As" Then
-                          f.Controls.OfType(Of Control).SelectMany(Function(c) AllControls(c)).OfType(Of ComboBox).First(Function(c) c.Text = "Address Book.txt").Text = file
+                          AllControls(f).OfType(Of ComboBox).First(Function(c) c.Text = "Address Book.txt").Text = file
                           Press(f, "Save")
                           Dim viewer As frmPrntViewer = Application.OpenForms.OfType(Of frmPrntViewer).Single()
-                          viewer.BeginInvoke(New MethodInvoker(Sub() Click(viewer.tbrMain, viewer.TbarBtnClose)))
+                          viewer.BeginInvoke(New MethodInvoker(Sub() ClickButton(viewer.tbrMain, viewer.TbarBtnClose)))
                           Return True
                       End If
                       Return False
@@ -221,9 +200,5 @@ Public Class PrintTests
         Assert.Equal(2 + 1 + 62, lines.Length)
         frmMain.Close()
     End Sub
-
-    Private Shared Function AllControls(ByVal c As Control) As IEnumerable(Of Control)
-        Return {c}.Concat(c.Controls.OfType(Of Control).SelectMany(Function(x) AllControls(x)))
-    End Function
 
 End Class

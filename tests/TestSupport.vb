@@ -38,11 +38,66 @@ Module TestSupport
         Return frmMain
     End Function
 
+    ''' <summary>Calls a control's protected On... method, as the control itself does on an input.</summary>
+    Sub Raise(ByVal target As Object, ByVal strMethod As String, ByVal args As EventArgs)
+        target.GetType().GetMethod(strMethod, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance,
+                                   Nothing, New Type() {args.GetType()}, Nothing).Invoke(target, New Object() {args})
+    End Sub
+
     ''' <summary>Raises a mouse press on a control, as a click of button at (x, y) would.</summary>
     Sub MouseDownOn(ByVal target As Control, ByVal button As MouseButtons, ByVal x As Integer, ByVal y As Integer)
-        GetType(Control).GetMethod("OnMouseDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance) _
-            .Invoke(target, New Object() {New MouseEventArgs(button, 1, x, y, 0)})
+        Raise(target, "OnMouseDown", New MouseEventArgs(button, 1, x, y, 0))
     End Sub
+
+    ''' <summary>A point of the book bar where the given item or group header lies.</summary>
+    Function PointOf(ByVal bar As Janus.Windows.ButtonBar.ButtonBar, ByVal target As Object) As Drawing.Point
+        For y As Integer = 0 To bar.ClientSize.Height - 1
+            Dim p As New Drawing.Point(10, y)
+            If bar.GetItemFromPoint(p) Is target OrElse bar.GetGroupFromPoint(p) Is target Then Return New Drawing.Point(10, y + 5)
+        Next
+        Throw New InvalidOperationException("not on the bar")
+    End Function
+
+    ''' <summary>Clicks a book on the book bar with the left button, press and release.</summary>
+    Sub ClickBook(ByVal frmMain As frmMainNew, ByVal item As Janus.Windows.ButtonBar.ButtonBarItem)
+        Dim p As Drawing.Point = PointOf(frmMain.ButtonBar1, item)
+        MouseDownOn(frmMain.ButtonBar1, MouseButtons.Left, p.X, p.Y)
+        Raise(frmMain.ButtonBar1, "OnMouseUp", New MouseEventArgs(MouseButtons.Left, 1, p.X, p.Y, 0))
+    End Sub
+
+    ''' <summary>Clicks a toolbar button, raising the toolbar's ButtonClick as a user's click does.</summary>
+    Sub ClickButton(ByVal bar As ToolBar, ByVal button As ToolBarButton)
+        Raise(bar, "OnButtonClick", New ToolBarButtonClickEventArgs(button))
+    End Sub
+
+    ''' <summary>Clicks the toolbar button with this tag.</summary>
+    Sub ClickButton(ByVal bar As ToolBar, ByVal tag As String)
+        ClickButton(bar, bar.Buttons.Cast(Of ToolBarButton).First(Function(b) tag.Equals(b.Tag)))
+    End Sub
+
+    ''' <summary>Every control inside parent, at any depth.</summary>
+    Function AllControls(ByVal parent As Control) As IEnumerable(Of Control)
+        Return parent.Controls.Cast(Of Control).SelectMany(Function(c) {c}.Concat(AllControls(c)))
+    End Function
+
+    ''' <summary>
+    ''' The texts of the PDFs printed since since, one per file, from ~/PDF of the user (found in the
+    ''' password file, as the tests run with a home of their own).
+    ''' </summary>
+    Function PrintedTexts(ByVal since As Date) As List(Of String)
+        Dim folder As String = IO.Path.Combine(IO.File.ReadAllLines("/etc/passwd").Select(Function(l) l.Split(":"c)).First(Function(p) p(0) = Environment.UserName)(5), "PDF")
+        Dim texts As New List(Of String)
+        If Not IO.Directory.Exists(folder) Then Return texts
+        For Each file As String In IO.Directory.GetFiles(folder, "*.pdf")
+            If IO.File.GetLastWriteTime(file) < since Then Continue For
+            Dim info As New ProcessStartInfo("pdftotext", "-q -layout """ & file & """ -") With {.UseShellExecute = False, .RedirectStandardOutput = True}
+            Using proc As Process = Process.Start(info)
+                texts.Add(proc.StandardOutput.ReadToEnd())
+                proc.WaitForExit()
+            End Using
+        Next
+        Return texts
+    End Function
 
     ''' <summary>Runs action with a recording xdg-open first on PATH; returns what it was handed.</summary>
     Function Opened(ByVal action As Action) As String

@@ -249,10 +249,6 @@ Public Class ToolsTests
                End Function
     End Function
 
-    Private Shared Function AllControls(ByVal parent As Control) As IEnumerable(Of Control)
-        Return parent.Controls.Cast(Of Control).SelectMany(Function(c) {c}.Concat(AllControls(c)))
-    End Function
-
     <Fact>
     Public Sub BackUpAndRestoreTheDataFile()
         Dim frmMain As frmMainNew = OpenMainWindow()
