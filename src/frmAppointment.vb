@@ -227,7 +227,6 @@ Public Class frmAppointment
                     ' start of 10:00 and a reminder at 9:45 give 0:15:00, which selects "0, 0, 15,
                     ' 0". Combo values must use this days, hours, minutes, seconds form.
                     ts = f.Subtract(rdr("ReminderDate"))
-                    mDuration = ts
                     cboReminder.Tag = ts
                     cboReminder.SelectedValue = CStr(ts.Days) & ", " & CStr(ts.Hours) & ", " & CStr(ts.Minutes) & ", " & CStr(ts.Seconds)
                 End If

@@ -195,6 +195,7 @@ Public Class frmDeleteBookNew
 				Else
 					frmMainForm.GridEX1.SetDataBinding(New DataTable, "")
 					frmMainForm.lblCaption.Text = ""
+					frmMainForm.Text = ""
 				End If
 			End If
 

@@ -107,6 +107,7 @@ Partial Public Class frmMainNew
 		Me.mnuBackup = New System.Windows.Forms.MenuItem
 		Me.mnuRestore = New System.Windows.Forms.MenuItem
 		Me.MenuItem23 = New System.Windows.Forms.MenuItem
+		Me.MenuItem20 = New System.Windows.Forms.MenuItem
 		Me.mnuSetPassword = New System.Windows.Forms.MenuItem
 		Me.MenuItem22 = New System.Windows.Forms.MenuItem
 		Me.mnuOptions = New System.Windows.Forms.MenuItem
@@ -321,7 +322,7 @@ Partial Public Class frmMainNew
 		'
 		'MM_Tools
 		'
-		Me.MM_Tools.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.mnuFind, Me.MenuItem25, Me.mnuScan, Me.mnuGroupEmail, Me.MenuItem24, Me.mnuBackup, Me.mnuRestore, Me.MenuItem23, Me.mnuSetPassword, Me.MenuItem22, Me.mnuOptions})
+		Me.MM_Tools.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.mnuFind, Me.MenuItem25, Me.mnuScan, Me.mnuGroupEmail, Me.MenuItem24, Me.mnuBackup, Me.mnuRestore, Me.MenuItem23, Me.MenuItem20, Me.MenuItem22, Me.mnuOptions})
 		Me.MM_Tools.Index = 2
 		Me.MM_Tools.Text = "&Tools"
 		'
@@ -366,9 +367,15 @@ Partial Public Class frmMainNew
 		Me.MenuItem23.Index = 7
 		Me.MenuItem23.Text = "-"
 		'
+		'MenuItem20
+		'
+		Me.MenuItem20.Index = 8
+		Me.MenuItem20.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.mnuSetPassword})
+		Me.MenuItem20.Text = "&Advanced Tools"
+		'
 		'mnuSetPassword
 		'
-		Me.mnuSetPassword.Index = 8
+		Me.mnuSetPassword.Index = 0
 		Me.mnuSetPassword.Text = "Set &Password..."
 		'
 		'MenuItem22

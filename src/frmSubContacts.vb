@@ -424,8 +424,9 @@ Public Class frmSubContacts
                 gdbsDBase = New OleDbConnection(gstrConString)
                 gdbsDBase.Open()
 
+                mlngRecordID = CInt(Trim(Mid(CStr(lstNames.SelectedItem), 100)))
                 strSQLString = "SELECT * FROM [MoreAddresses] " & _
-                "WHERE [MeID] = " & CInt(Trim(Mid(CStr(lstNames.SelectedItem), 100)))
+                "WHERE [MeID] = " & mlngRecordID
 
                 cmdSub = New OleDbCommand(strSQLString, gdbsDBase)
                 rsSub = cmdSub.ExecuteReader

@@ -360,11 +360,8 @@ Public Class ContactWindowTests
         frmMain.Close()
     End Sub
 
-    <Fact>
-    Public Sub SubContactsAreAddedDialledMailedAndDeleted()
-        Dim frmMain As frmMainNew = OpenBook()
-        frmMain.cmdABC_A.PerformClick()
-        Dim frmContact As frmAddressNew = OpenCurrent(frmMain)
+    ''' <summary>Opens the contact's sub-contacts from its toolbar.</summary>
+    Private Shared Function OpenSubContacts(ByVal frmContact As frmAddressNew) As frmSubContacts
         Dim frmSub As frmSubContacts = Nothing
         ' The toolbar opens the window modally; it is handed over and shown on its own.
         Answering(Function(f)
@@ -375,6 +372,15 @@ Public Class ContactWindowTests
                   End Function, Sub() ClickButton(frmContact.ToolBar1, frmContact.btnMoreAdd))
         frmSub.LoadUp(frmContact.RecordID, frmContact.Text)
         frmSub.Show()
+        Return frmSub
+    End Function
+
+    <Fact>
+    Public Sub SubContactsAreAddedDialledMailedAndDeleted()
+        Dim frmMain As frmMainNew = OpenBook()
+        frmMain.cmdABC_A.PerformClick()
+        Dim frmContact As frmAddressNew = OpenCurrent(frmMain)
+        Dim frmSub As frmSubContacts = OpenSubContacts(frmContact)
         Assert.Equal("Additional Addresses - Adam", frmSub.Text)
 
         frmSub.btnAdd.PerformClick()
@@ -392,6 +398,25 @@ Public Class ContactWindowTests
         Answering(Function(f) Press(f, "Yes"), Sub() frmSub.btnDelete.PerformClick())
         Assert.Empty(Query("SELECT * FROM MoreAddresses").Rows)
         Assert.Equal(0, frmSub.lstNames.Items.Count)
+        frmSub.Close()
+        frmContact.Close()
+        frmMain.Close()
+    End Sub
+
+    <Fact>
+    Public Sub SavingTheSelectedSubContactUpdatesItsOwnRow()
+        Dim frmMain As frmMainNew = OpenBook()
+        frmMain.cmdABC_A.PerformClick()
+        Dim frmContact As frmAddressNew = OpenCurrent(frmMain)
+        For Each strName As String In {"Home", "Office"}
+            Query("INSERT INTO MoreAddresses (Name, Address, PhoneHome1, PhoneHome2, PhoneWork1, PhoneWork2, Mobile, Fax, Email, Web, ContactsID) VALUES (?, '', '', '', '1', '', '', '', '', '', ?)", strName, frmContact.RecordID)
+        Next
+        Dim frmSub As frmSubContacts = OpenSubContacts(frmContact)
+        frmSub.lstNames.SelectedIndex = 1
+        frmSub.lstNames.SelectedIndex = 0
+        TypeInto(frmSub.txtDial_2, "999")
+        frmSub.btnSave.PerformClick()
+        Assert.Equal("Home 999,Office 1", String.Join(",", Query("SELECT Name, PhoneWork1 FROM MoreAddresses ORDER BY Name").Rows.Cast(Of DataRow).Select(Function(r) r(0) & " " & r(1))))
         frmSub.Close()
         frmContact.Close()
         frmMain.Close()

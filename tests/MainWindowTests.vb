@@ -196,6 +196,7 @@ Public Class MainWindowTests
 
         Assert.Equal(0, frmMain.GridEX1.RowCount)
         Assert.Equal("", frmMain.lblCaption.Text)
+        Assert.Equal("", frmMain.Text)
         frmDelete.Close()
         frmMain.Close()
     End Sub

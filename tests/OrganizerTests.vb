@@ -160,6 +160,22 @@ Public Class OrganizerTests
     End Sub
 
     <Fact>
+    Public Sub MovingTheStartOfAnAppointmentWithAReminderKeepsItsLength()
+        Dim frmMain As frmMainNew = OpenMainWindow()
+        AddRow("Dentist", Today.AddHours(9), Today.AddHours(8.75))
+        Dim view As OrganizerView = ShowOrganizer(frmMain)
+        MouseDownOn(view.Schedule, MouseButtons.Left, 100, 25)
+        Raise(view.Schedule, "OnDoubleClick", EventArgs.Empty)
+        Dim frm As frmAppointment = OpenForm(Of frmAppointment)()
+
+        frm.btnStartTime.PerformClick()
+        Raise(OpenForm(Of frmHourSelector)().lbl1000, "OnClick", EventArgs.Empty)
+        Assert.Equal(Today.AddHours(10.5), frm.calEndDate.Value.Date.Add(frm.calEndTime.Value.TimeOfDay))
+        frm.Close()
+        frmMain.Close()
+    End Sub
+
+    <Fact>
     Public Sub DeleteAppointmentOnlyOnceConfirmed()
         Dim frmMain As frmMainNew = OpenMainWindow()
         AddRow("Dentist", Today.AddHours(9))
