@@ -44,6 +44,7 @@ Partial Public Class frmAddressNew
     ''' </summary>
     Public Sub New()
         InitializeComponent()
+        KeepToolBarOutOfFocus(ToolBar1)
     End Sub
 
     ''' <summary>

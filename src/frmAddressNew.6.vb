@@ -373,7 +373,7 @@ Partial Public Class frmAddressNew
                     ' Pastes only when the clipboard offers text and a text box has focus;
                     ' otherwise nothing happens.
                     Dim data As IDataObject = Clipboard.GetDataObject()
-                    If (data.GetDataPresent(DataFormats.Text)) Then
+                    If data IsNot Nothing AndAlso data.GetDataPresent(DataFormats.Text) Then
                         If TypeOf Me.ActiveControl Is System.Windows.Forms.TextBox Then
                             DirectCast(ActiveControl, TextBox).Paste()
                             bChangedByUser = True

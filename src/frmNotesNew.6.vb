@@ -325,7 +325,7 @@ Partial Public Class frmNotesNew
 					Dim oClipObject As IDataObject = Clipboard.GetDataObject()
 
                     ' Nothing is pasted into plain text boxes unless the clipboard holds text.
-                    If (oClipObject.GetDataPresent(DataFormats.Text) = True) Then
+                    If oClipObject IsNot Nothing AndAlso oClipObject.GetDataPresent(DataFormats.Text) = True Then
                         If TypeOf Me.ActiveControl Is TextBox Then
                             CType(Me.ActiveControl, TextBox).Paste()
                             bChangedByUser = True

@@ -10,6 +10,7 @@ Partial Public Class frmNotesNew
         InitializeComponent()
 
         'Add any initialization after the InitializeComponent() call
+        KeepToolBarOutOfFocus(ToolBar1)
 
     End Sub
 

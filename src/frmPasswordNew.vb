@@ -35,9 +35,9 @@ Public Class frmPasswordNew
             ElseIf UCase(Trim(txtPassword.Text)) = gstrSysPassword Then
                 blnLoginSucceeded = C_GOOD_PASSWORD
                 VerifyPassword = True
-                ' Hiding the modal form ends ShowDialog while keeping the instance, so
+                ' Setting the result ends ShowDialog while keeping the instance, so
                 ' LoginSucceeded can still read the flag.
-                Me.Hide()
+                Me.DialogResult = System.Windows.Forms.DialogResult.OK
             Else
                 System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
                 MsgBox("Invalid Password, please try again!", MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly)

@@ -685,6 +685,14 @@ Module modMain
             Process.Start(strTarget)
         End If
     End Sub
+
+    ''' <summary>
+    ''' A click on a toolbar never takes the focus on Windows, so a window's ActiveControl stays the
+    ''' field its edit buttons act on. Mono selects a selectable toolbar when it is clicked.
+    ''' </summary>
+    Public Sub KeepToolBarOutOfFocus(ByVal bar As ToolBar)
+        GetType(Control).GetMethod("SetStyle", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(bar, New Object() {ControlStyles.Selectable, False})
+    End Sub
 #End Region
 
 

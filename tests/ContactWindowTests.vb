@@ -287,6 +287,31 @@ Public Class ContactWindowTests
     End Sub
 
     <Fact>
+    Public Sub ToolbarEditButtonsActOnTheFieldInUse()
+        Dim frmMain As frmMainNew = OpenBook()
+        frmMain.cmdABC_A.PerformClick()
+        Dim frmContact As frmAddressNew = OpenCurrent(frmMain)
+        Clipboard.Clear()
+        frmContact.txtCity.Focus()
+        Assert.Empty(Answering(Function(f) Press(f, "OK"), Sub() MouseClickButton(frmContact.ToolBar1, "Paste")))
+
+        frmContact.txtCity.SelectAll()
+        MouseClickButton(frmContact.ToolBar1, "Cut")
+        Assert.Equal("", frmContact.txtCity.Text)
+        frmContact.txtCountry.Focus()
+        frmContact.txtCountry.SelectAll()
+        MouseClickButton(frmContact.ToolBar1, "Paste")
+        Assert.Equal("Town", frmContact.txtCountry.Text)
+
+        TypeInto(frmContact.txtNotes, "Hello")
+        frmContact.txtNotes.SelectAll()
+        MouseClickButton(frmContact.ToolBar1, "Copy")
+        Assert.Equal("Hello", Clipboard.GetText())
+        Answering(Function(f) Press(f, "No"), Sub() frmContact.Close())
+        frmMain.Close()
+    End Sub
+
+    <Fact>
     Public Sub CopyAddressPutsThePostalAddressOnTheClipboard()
         Dim frmMain As frmMainNew = OpenBook()
         frmMain.cmdABC_A.PerformClick()

@@ -293,6 +293,8 @@ Public Class MainWindowTests
 
         Assert.Contains(seen, Function(s) s.Contains("Invalid Password"))
         Assert.Equal("ADD-1", frmMain.lblCaption.Tag)
+        ' The dialog gives the main window back once it is done.
+        Assert.True(frmMain.Enabled)
         frmMain.Close()
     End Sub
 

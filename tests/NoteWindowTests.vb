@@ -163,6 +163,20 @@ Public Class NoteWindowTests
     End Sub
 
     <Fact>
+    Public Sub ToolbarEditButtonsActOnTheFieldInUse()
+        Dim frmMain As frmMainNew = OpenNotebook("Alpha")
+        Dim frmNote As frmNotesNew = OpenNote(frmMain)
+        Clipboard.Clear()
+        frmNote.txtTitle.Focus()
+        Assert.Empty(Answering(Function(f) Press(f, "OK"), Sub() MouseClickButton(frmNote.ToolBar1, "Paste")))
+        frmNote.txtTitle.SelectAll()
+        MouseClickButton(frmNote.ToolBar1, "Copy")
+        Assert.Equal("Alpha", Clipboard.GetText())
+        frmNote.Close()
+        frmMain.Close()
+    End Sub
+
+    <Fact>
     Public Sub EmailFromANoteOpensTheMailAndLogsIt()
         Dim frmMain As frmMainNew = OpenNotebook("Alpha")
         Dim frmNote As frmNotesNew = OpenNote(frmMain)

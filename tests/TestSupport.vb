@@ -75,6 +75,19 @@ Module TestSupport
         ClickButton(bar, bar.Buttons.Cast(Of ToolBarButton).First(Function(b) tag.Equals(b.Tag)))
     End Sub
 
+    ''' <summary>
+    ''' Clicks the toolbar button with this tag as the windowing system delivers a click: a press
+    ''' and a release of the left button over it, handed to the toolbar's window procedure.
+    ''' </summary>
+    Sub MouseClickButton(ByVal bar As ToolBar, ByVal tag As String)
+        Dim bounds As Drawing.Rectangle = bar.Buttons.Cast(Of ToolBarButton).First(Function(b) tag.Equals(b.Tag)).Rectangle
+        Dim position As New IntPtr((bounds.Y + 5) << 16 Or (bounds.X + 5))
+        For Each message As Integer In {&H201, &H202}
+            Dim args() As Object = {Windows.Forms.Message.Create(bar.Handle, message, New IntPtr(If(message = &H201, 1, 0)), position)}
+            GetType(Control).GetMethod("WndProc", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(bar, args)
+        Next
+    End Sub
+
     ''' <summary>Every control inside parent, at any depth.</summary>
     Function AllControls(ByVal parent As Control) As IEnumerable(Of Control)
         Return parent.Controls.Cast(Of Control).SelectMany(Function(c) {c}.Concat(AllControls(c)))
