@@ -99,13 +99,16 @@ Module TestSupport
         Return texts
     End Function
 
-    ''' <summary>Runs action with a recording xdg-open first on PATH; returns what it was handed.</summary>
-    Function Opened(ByVal action As Action) As String
+    ''' <summary>
+    ''' Runs action with a recording command (xdg-open, or another such as the help viewer) first
+    ''' on PATH; returns what it was handed.
+    ''' </summary>
+    Function Opened(ByVal action As Action, Optional ByVal strCommand As String = "xdg-open") As String
         Dim strFolder As String = IO.Path.Combine(IO.Path.GetTempPath(), "xdg-" & Guid.NewGuid().ToString("N"))
         Dim strPath As String = Environment.GetEnvironmentVariable("PATH")
         IO.Directory.CreateDirectory(strFolder)
-        IO.File.WriteAllText(IO.Path.Combine(strFolder, "xdg-open"), "#!/bin/sh" & vbLf & "echo ""$@"" >> """ & strFolder & "/opened""" & vbLf)
-        Process.Start("chmod", "+x " & strFolder & "/xdg-open").WaitForExit()
+        IO.File.WriteAllText(IO.Path.Combine(strFolder, strCommand), "#!/bin/sh" & vbLf & "echo ""$@"" >> """ & strFolder & "/opened""" & vbLf)
+        Process.Start("chmod", "+x " & strFolder & "/" & strCommand).WaitForExit()
         Environment.SetEnvironmentVariable("PATH", strFolder & ":" & strPath)
         Try
             action()
