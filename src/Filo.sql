@@ -1,7 +1,8 @@
 -- Filo.dat: every table and column the program uses, and the rows a fresh, unregistered database
 -- starts with. The build runs this through sqlite3 when Filo.dat is not beside Filo.exe yet.
--- Autonumber keys are INTEGER PRIMARY KEY, Yes/No columns BOOLEAN NOT NULL DEFAULT 0, text is
--- compared and sorted without regard to case as Jet does, dates are DATETIME holding ISO text.
+-- Autonumber keys are INTEGER PRIMARY KEY AUTOINCREMENT (a deleted row's id is never given again,
+-- as with Jet), Yes/No columns BOOLEAN NOT NULL DEFAULT 0, text is compared and sorted without
+-- regard to case as Jet does, dates are DATETIME holding ISO text.
 
 CREATE TABLE IntSetting (
     Name TEXT COLLATE NOCASE,
@@ -11,14 +12,14 @@ CREATE TABLE IntSetting (
 );
 
 CREATE TABLE IntGroup (
-    MeID INTEGER PRIMARY KEY,
+    MeID INTEGER PRIMARY KEY AUTOINCREMENT,
     GroupName TEXT COLLATE NOCASE,
     IsNotesGroup BOOLEAN NOT NULL DEFAULT 0,
     PositionGroup INT
 );
 
 CREATE TABLE IntGroupItem (
-    MeID INTEGER PRIMARY KEY,
+    MeID INTEGER PRIMARY KEY AUTOINCREMENT,
     GroupID INT,
     ItemName TEXT COLLATE NOCASE,
     Position INT,
@@ -35,7 +36,7 @@ CREATE TABLE IntGroupItem (
 );
 
 CREATE TABLE Addresses (
-    MeID INTEGER PRIMARY KEY,
+    MeID INTEGER PRIMARY KEY AUTOINCREMENT,
     Name TEXT COLLATE NOCASE,
     Address TEXT COLLATE NOCASE,
     City TEXT COLLATE NOCASE,
@@ -54,7 +55,7 @@ CREATE TABLE Addresses (
 );
 
 CREATE TABLE [References] (
-    MeID INTEGER PRIMARY KEY,
+    MeID INTEGER PRIMARY KEY AUTOINCREMENT,
     Title TEXT COLLATE NOCASE,
     Date DATETIME,
     [Field 1] TEXT COLLATE NOCASE,
@@ -132,7 +133,7 @@ CREATE TABLE ExtraFieldsReferences (
 );
 
 CREATE TABLE ActivityLog_Addresses (
-    MeID INTEGER PRIMARY KEY,
+    MeID INTEGER PRIMARY KEY AUTOINCREMENT,
     ParentID INT,
     Type TEXT COLLATE NOCASE,
     DateTime DATETIME,
@@ -142,7 +143,7 @@ CREATE TABLE ActivityLog_Addresses (
 );
 
 CREATE TABLE ActivityLog_References (
-    MeID INTEGER PRIMARY KEY,
+    MeID INTEGER PRIMARY KEY AUTOINCREMENT,
     ParentID INT,
     Type TEXT COLLATE NOCASE,
     DateTime DATETIME,
@@ -161,14 +162,14 @@ CREATE TABLE Status (
 );
 
 CREATE TABLE IntCat_Notes (
-    MeID INTEGER PRIMARY KEY,
+    MeID INTEGER PRIMARY KEY AUTOINCREMENT,
     ForeignKey INT,
     Name TEXT COLLATE NOCASE,
     Folder BOOLEAN NOT NULL DEFAULT 0
 );
 
 CREATE TABLE IntCat_Contacts (
-    MeID INTEGER PRIMARY KEY,
+    MeID INTEGER PRIMARY KEY AUTOINCREMENT,
     ForeignKey INT,
     Name TEXT COLLATE NOCASE,
     Folder BOOLEAN NOT NULL DEFAULT 0
@@ -190,7 +191,7 @@ CREATE TABLE GroupEmail_Contacts (
 );
 
 CREATE TABLE MoreAddresses (
-    MeID INTEGER PRIMARY KEY,
+    MeID INTEGER PRIMARY KEY AUTOINCREMENT,
     ContactsID INT,
     Name TEXT COLLATE NOCASE,
     Address TEXT COLLATE NOCASE,
@@ -205,7 +206,7 @@ CREATE TABLE MoreAddresses (
 );
 
 CREATE TABLE Organizer (
-    MeID INTEGER PRIMARY KEY,
+    MeID INTEGER PRIMARY KEY AUTOINCREMENT,
     OwnerID INT,
     CreatedBy INT,
     StartDate DATETIME,
@@ -219,6 +220,10 @@ CREATE TABLE Organizer (
 
 -- Not registered yet and no trial dates: the first start stamps them (EvaluationCheck).
 INSERT INTO IntSetting (Name, Value) VALUES ('RegisteredVersion', 'NO');
+
+-- The user's name and company, blank until Tools > Options saves them here (Settings.SaveSettings).
+INSERT INTO IntSetting (Name, Value, Extra, Extra1) VALUES ('UserName', '', '', '');
+INSERT INTO IntSetting (Name, Value, Extra, Extra1) VALUES ('UserCompanyName', '', '', '');
 
 -- The log types a new log item defaults to and that cannot be deleted (frmLogTypes, frmLog).
 INSERT INTO ActivityLog_Types ([Desc]) VALUES ('Log');

@@ -397,4 +397,24 @@ Public Class ContactWindowTests
         frmMain.Close()
     End Sub
 
+    <Fact>
+    Public Sub ContactAddedAfterTheLastWasDeletedHasNoneOfItsLog()
+        Dim frmMain As frmMainNew = OpenBook()
+        Query("INSERT INTO ActivityLog_Addresses (ParentID, Type, DateTime, Description, Status) VALUES (3, 'Log', '2024-01-01', 'Mary called', 0)")
+        frmMain.cmdABC_M.PerformClick()
+        Answering(Function(f) Press(f, "Yes"), Sub() frmMain.mnuDelete.PerformClick())
+        frmMain.mnuNew.PerformClick()
+        Dim frmContact As frmAddressNew = Application.OpenForms.OfType(Of frmAddressNew).Single()
+        TypeInto(frmContact.txtName, "Bob")
+        ClickButton(frmContact.ToolBar1, frmContact.btnSaveClose)
+        Application.DoEvents()
+
+        frmMain.cmdABC_B.PerformClick()
+        frmContact = OpenCurrent(frmMain)
+        Assert.Equal("Bob", frmContact.txtName.Text)
+        Assert.Equal(0, frmContact.GridLog.RecordCount)
+        frmContact.Close()
+        frmMain.Close()
+    End Sub
+
 End Class

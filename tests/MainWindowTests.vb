@@ -552,4 +552,17 @@ Public Class MainWindowTests
         Assert.Equal(3L, Query("SELECT GroupID FROM IntGroupItem WHERE MeID = 1").Rows(0)(0))
     End Sub
 
+    <Fact>
+    Public Sub OptionsSaveTheUserNameAndCompanyInTheDataFile()
+        Dim frmMain As frmMainNew = OpenMainWindow()
+        Answering(Function(f)
+                      If Not TypeOf f Is frmOptionsNew Then Return Press(f, "OK")
+                      CType(f, frmOptionsNew).txtUserName.Text = "Ann Smith"
+                      CType(f, frmOptionsNew).txtCompanyName.Text = "Smith Ltd"
+                      Return Press(f, "Save")
+                  End Function, Sub() frmMain.mnuOptions.PerformClick())
+        Assert.Equal({"Smith Ltd", "Ann Smith"}, Query("SELECT Value FROM IntSetting WHERE Name IN ('UserCompanyName', 'UserName') ORDER BY Name").Rows.Cast(Of DataRow).Select(Function(r) r(0)))
+        frmMain.Close()
+    End Sub
+
 End Class

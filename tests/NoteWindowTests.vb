@@ -372,4 +372,27 @@ Public Class NoteWindowTests
         frmMain.Close()
     End Sub
 
+    <Fact>
+    Public Sub DoubleClickedLogEntryIsSavedAndListedAgain()
+        AddLogsAndOpen(Sub(frmNote)
+                           frmNote.TabControl1.SelectedTab = frmNote.tabLog
+                           Application.DoEvents()
+                           Dim grid As Janus.Windows.GridEX.GridEX = frmNote.GridLog
+                           Dim cell As Drawing.Rectangle = grid.GetCellDisplayRectangle(0, 0, False)
+                           ' The double-click's two presses; the second, on the current cell, starts an in-cell edit.
+                           For i As Integer = 1 To 2
+                               MouseDownOn(grid, MouseButtons.Left, cell.X + 5, cell.Y + 5)
+                               Raise(grid, "OnMouseUp", New MouseEventArgs(MouseButtons.Left, 1, cell.X + 5, cell.Y + 5, 0))
+                           Next
+                           Dim seen As List(Of String) = Answering(Function(f)
+                                                                       If Not TypeOf f Is frmLog Then Return Press(f, "OK")
+                                                                       Type(CType(f, frmLog).txtDesc, "A2")
+                                                                       Return Posted(CType(f, frmLog).tbrMain, "SaveClose")
+                                                                   End Function, Sub() Raise(grid, "OnDoubleClick", EventArgs.Empty))
+                           Assert.DoesNotContain(seen, Function(s) s.StartsWith("Error"))
+                           Assert.Equal(3, grid.RecordCount)
+                           Assert.Equal("A2", grid.GetValue(grid.RootTable.Columns("Description")))
+                       End Sub)
+    End Sub
+
 End Class

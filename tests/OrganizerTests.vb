@@ -298,4 +298,56 @@ Public Class OrganizerTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub RightClickedAppointmentIsTheOneDeletedFromTheContextMenu()
+        Dim frmMain As frmMainNew = OpenMainWindow()
+        AddRow("Dentist", Today.AddHours(9))
+        AddRow("Lunch", Today.AddHours(10))
+        Dim view As OrganizerView = ShowOrganizer(frmMain)
+        MouseDownOn(view.Schedule, MouseButtons.Left, 100, 25)
+        Dim y As Integer = Enumerable.Range(0, view.Schedule.Height).First(Function(i) view.Schedule.GetAppointmentAt(100, i)?.Text = "Lunch")
+        MouseDownOn(view.Schedule, MouseButtons.Right, 100, y)
+        Answering(Function(f) Press(f, "Yes"), Sub() view.CM_Org_Delete.PerformClick())
+        Assert.Equal(New String() {"Dentist"}, Query("SELECT Subject FROM Organizer").Rows.Cast(Of DataRow)().Select(Function(r) CStr(r(0))).ToArray())
+        frmMain.Close()
+    End Sub
+
+    <Fact>
+    Public Sub AppointmentDateBoxesDropDownACalendarInTheOrganizerCalendarsFont()
+        Dim frmMain As frmMainNew = OpenMainWindow()
+        Dim view As OrganizerView = ShowOrganizer(frmMain)
+        Dim sizes As New List(Of Single)
+        Answering(Function(f)
+                      If Not TypeOf f Is frmAppointment Then Return Press(f, "No")
+                      sizes.Add(CType(f, frmAppointment).calStartDate.CalendarFont.Size)
+                      sizes.Add(CType(f, frmAppointment).calEndDate.CalendarFont.Size)
+                      ToolBarClick(CType(f, frmAppointment).tbrMain, "Close")
+                      Return True
+                  End Function, Sub() SideBar(view, "New"))
+        ' The size at which Mono's month calendar draws the day numbers.
+        Assert.Equal({view.Calendar.Font.Size, view.Calendar.Font.Size}, sizes)
+        frmMain.Close()
+    End Sub
+
+    <Fact>
+    Public Sub SideBarAddTakesTheIntervalJustSetInOptions()
+        Dim frmMain As frmMainNew = OpenMainWindow()
+        Dim view As OrganizerView = ShowOrganizer(frmMain)
+        Dim saved As Short = gobjSettings.AppointmentInterval
+        Try
+            Answering(Function(f)
+                          If Not TypeOf f Is frmOptionsNew Then Return False
+                          CType(f, frmOptionsNew).cboAppointmentInterval.SelectedIndex = 4
+                          Return Press(f, "Save")
+                      End Function, Sub() frmMain.mnuOptions.PerformClick())
+            Answering(SaveNew("An hour"), Sub() SideBar(view, "New"))
+            Dim row As DataRow = Query("SELECT StartDate, EndDate FROM Organizer").Rows(0)
+            Assert.Equal(TimeSpan.FromHours(1), CDate(row("EndDate")) - CDate(row("StartDate")))
+        Finally
+            gobjSettings.AppointmentInterval = saved
+            gobjSettings.SaveSettings()
+        End Try
+        frmMain.Close()
+    End Sub
+
 End Class

@@ -29,6 +29,14 @@ Namespace Janus.Windows.CalendarCombo
 
         Public Sub New()
             Format = DateTimePickerFormat.Short
+            CalendarFont = Janus.Windows.Schedule.Calendar.DayNumberFont(Font)
+        End Sub
+
+        ' The DateTimePicker hands its font to the drop-down calendar, which draws days only at the size the
+        ' organizer's calendar uses.
+        Protected Overrides Sub OnFontChanged(ByVal e As EventArgs)
+            MyBase.OnFontChanged(e)
+            CalendarFont = Janus.Windows.Schedule.Calendar.DayNumberFont(Font)
         End Sub
 
         Public Property BorderStyle As BorderStyle

@@ -269,7 +269,7 @@ Namespace Janus.Windows.GridEX
         ' Raised after the DataGridView's own mouse-up work, so a column resize is finished by then.
         Public Shadows Event MouseUp As MouseEventHandler
 
-        Private mTable As DataTable
+        Private WithEvents mTable As DataTable
         Private mRoot As GridEXTable
         Private mLayout As GridEXLayout
         Private mSelectionMode As SelectionMode
@@ -556,6 +556,12 @@ Namespace Janus.Windows.GridEX
                 Next
                 Rows(i).DefaultCellStyle = style
             Next
+        End Sub
+
+        ' A cell being edited is left unsaved before the bound table is emptied (as for a refill):
+        ' the DataGridView cannot drop the edited row otherwise.
+        Private Sub mTable_TableClearing(ByVal sender As Object, ByVal e As DataTableClearEventArgs) Handles mTable.TableClearing
+            If IsCurrentCellInEditMode Then CancelEdit()
         End Sub
 
         Protected Overrides Sub OnDataBindingComplete(ByVal e As DataGridViewBindingCompleteEventArgs)

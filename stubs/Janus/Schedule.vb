@@ -473,6 +473,9 @@ Namespace Janus.Windows.Schedule
             End Get
             Set(ByVal value As Interval)
                 mInterval = value
+                ' The selection becomes the one slot of the new length that holds its start.
+                mSelStart = mSelStart.Date.AddMinutes(Math.Floor(mSelStart.TimeOfDay.TotalMinutes / CInt(value)) * CInt(value))
+                mSelEnd = mSelStart.Add(Slot)
                 OnDatesChanged()
             End Set
         End Property
@@ -959,7 +962,8 @@ Namespace Janus.Windows.Schedule
             Focus()
             EnsureBound()
             mDownApp = GetAppointmentAt(e.X, e.Y)
-            If e.Button = MouseButtons.Left Then
+            ' A right click selects the appointment under it unless it is selected already.
+            If e.Button = MouseButtons.Left OrElse (e.Button = MouseButtons.Right AndAlso mDownApp IsNot Nothing AndAlso Not mDownApp.Selected) Then
                 If mDownApp IsNot Nothing Then
                     If (ModifierKeys And Keys.Control) = 0 Then
                         For Each app As ScheduleAppointment In mApps.List
@@ -1089,13 +1093,18 @@ Namespace Janus.Windows.Schedule
 
         Public Sub New()
             MaxSelectionCount = 42
-            Font = New Font(Font.FontFamily, 8)
+            Font = DayNumberFont(Font)
         End Sub
 
         ' Mono's MonthCalendar draws no days at some font sizes (8.25 and 9 among them); 8 points works.
+        ' The date boxes' drop-down calendars take it too.
+        Friend Shared Function DayNumberFont(ByVal f As Font) As Font
+            Return New Font(f.FontFamily, 8, f.Style)
+        End Function
+
         Protected Overrides Sub OnFontChanged(ByVal e As EventArgs)
             If Font.Size <> 8 Then
-                Font = New Font(Font.FontFamily, 8, Font.Style)
+                Font = DayNumberFont(Font)
                 Return
             End If
             MyBase.OnFontChanged(e)
