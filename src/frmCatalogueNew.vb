@@ -139,8 +139,8 @@ Public Class frmCatalogueNew
         Try
             nodeNew.ImageIndex = 0
             nodeNew.SelectedImageIndex = 0
-            'get filepath only
-            strTemp = lblDriveFolder.Text
+            'get filepath only; a "/", as Mono's folder browser gives, separates folders as "\" does
+            strTemp = Replace(lblDriveFolder.Text, "/", "\")
             ' Keeps the text after the last backslash. For example, "C:\Data\Photos" gives
             ' "Photos", and "C:\" gives "".
             i = InStr(strTemp, "\")

@@ -232,18 +232,36 @@ Public Class ContactWindowTests
                          Sub() Raise(frmMain.ButtonBar1, "OnDragDrop", New DragEventArgs(data, intKeyState, pt.X, pt.Y, DragDropEffects.All, DragDropEffects.Move)))
     End Function
 
-    ''' <summary>A drag moves, a drag with Ctrl copies, and a drop on the book shown is refused.</summary>
+    ''' <summary>Presses (xdotool's keydown) or releases (keyup) Ctrl on the keyboard, and waits until the program sees it.</summary>
+    Private Shared Sub CtrlKey(ByVal strAction As String)
+        Process.Start("xdotool", strAction & " ctrl").WaitForExit()
+        For i As Integer = 1 To 50
+            Application.DoEvents()
+            If ((Control.ModifierKeys And Keys.Control) <> 0) = (strAction = "keydown") Then Exit Sub
+            Threading.Thread.Sleep(20)
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' A drag moves, a drag with Ctrl copies, and a drop on the book shown is refused. The drag events
+    ''' carry a key state of 0, as Mono's do.
+    ''' </summary>
     <Fact>
     Public Sub DraggingOntoABookMovesOrWithCtrlCopies()
         Dim frmMain As frmMainNew = OpenBook()
         AddWorkBook(frmMain)
         frmMain.cmdABC_A.PerformClick()
-        DragOnto(frmMain, "ADD-3", 9)
+        CtrlKey("keydown")
+        Try
+            DragOnto(frmMain, "ADD-3", 0)
+        Finally
+            CtrlKey("keyup")
+        End Try
         Assert.Equal("Adam,Mary,Steve", GridNames(frmMain))
         frmMain.cmdABC_M.PerformClick()
-        DragOnto(frmMain, "ADD-3", 1)
+        DragOnto(frmMain, "ADD-3", 0)
         Assert.Equal("Adam,Steve", GridNames(frmMain))
-        Assert.Contains(DragOnto(frmMain, "ADD-1", 1), Function(s) s.Contains("cannot copy or move"))
+        Assert.Contains(DragOnto(frmMain, "ADD-1", 0), Function(s) s.Contains("cannot copy or move"))
 
         Assert.Equal("Adam,Mary", String.Join(",", Query("SELECT Name FROM Addresses WHERE IntGroupID = 3 ORDER BY Name").Rows.Cast(Of DataRow).Select(Function(r) r(0))))
         Assert.Equal(2, Query("SELECT * FROM Addresses WHERE IntGroupID = 1").Rows.Count)

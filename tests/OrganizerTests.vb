@@ -208,8 +208,15 @@ Public Class OrganizerTests
         Dim frmPreview As frmPrintPreview = OpenForm(Of frmPrintPreview)()
         Assert.Same(view.SchedulePrintDocument1, frmPreview.PrintPreviewControl1.Document)
         Assert.False(frmMain.Visible)
-        ToolBarClick(frmPreview.tbrMain, "Close")
+        Assert.True(WaitFor(Function() view.SchedulePrintDocument1.PrintController.IsPreview, 5))
+
+        ' After the preview, its own Print and a later Print of the schedule each reach the printer.
+        Dim printed As Func(Of Integer) = Function() PrintedTexts(started).Where(Function(text) text.Contains(tag)).Count()
+        ToolBarClick(frmPreview.tbrMain, "Print")
         Assert.True(WaitFor(Function() frmPreview.IsDisposed AndAlso frmMain.Visible, 5))
+        Assert.True(WaitFor(Function() printed() = 2, 20))
+        SideBar(view, "Print")
+        Assert.True(WaitFor(Function() printed() = 3, 20))
         frmMain.Close()
     End Sub
 

@@ -101,6 +101,7 @@ Public Class ToolsTests
         IO.File.WriteAllText(IO.Path.Combine(strFolder, "Day 1", "sea.jpg"), "")
         IO.File.WriteAllText(IO.Path.Combine(strFolder, "site.url"), "[InternetShortcut]" & vbCrLf & "URL=http://example.org/" & vbCrLf)
         Dim intStage As Integer
+        Dim strTitle As String = ""
         Dim seen As List(Of String) = Answering(Function(f)
                                                     If TypeOf f Is frmCatalogueNew Then
                                                         Dim frmScan As frmCatalogueNew = f
@@ -138,6 +139,7 @@ Public Class ToolsTests
                                                         Dim frmSave As frmSaveCatalogueNew = f
                                                         If intStage = 4 Then
                                                             intStage = 5
+                                                            strTitle = frmSave.txtTitle.Text
                                                             frmSave.optAddBook.Checked = True
                                                             Press(f, "Save")
                                                         ElseIf intStage = 5 And Not frmSave.cmdSave.Enabled Then
@@ -149,6 +151,7 @@ Public Class ToolsTests
                                                     Return Press(f, "OK")
                                                 End Function, Sub() frmMain.mnuScan.PerformClick())
 
+        Assert.Equal("Holiday", strTitle)
         Dim rowContact As DataRow = Query("SELECT * FROM Addresses").Rows(0)
         Assert.Equal(1L, rowContact("IntGroupID"))
         Dim names = Query("SELECT Name FROM IntCat_Contacts WHERE ForeignKey = ? ORDER BY MeID", rowContact("MeID")).Rows.Cast(Of DataRow).Select(Function(r) CStr(r(0)))

@@ -434,11 +434,19 @@ Namespace Janus.Windows.ButtonBar
             DoDragDrop(New DataObject(item), DragDropEffects.Move)
         End Sub
 
-        ' Dragging over a group's header opens that group.
+        ' Dragging over a group's header opens that group. Mono's X11 drag hands a key state of 0: the
+        ' handlers are given the pressed button and Ctrl (8) as the real control's events carry them.
         Protected Overrides Sub OnDragOver(ByVal e As DragEventArgs)
             Dim grp As ButtonBarGroup = TryCast(HitTest(PointToClient(New Point(e.X, e.Y))), ButtonBarGroup)
             If grp IsNot Nothing AndAlso grp IsNot mSelectedGroup Then SelectedGroup = grp
-            MyBase.OnDragOver(e)
+            If e.KeyState <> 0 Then
+                MyBase.OnDragOver(e)
+                Return
+            End If
+            Dim state As Integer = If(MouseButtons = MouseButtons.Right, 2, 1) Or If((ModifierKeys And Keys.Control) <> 0, 8, 0)
+            Dim args As New DragEventArgs(e.Data, state, e.X, e.Y, e.AllowedEffect, e.Effect)
+            MyBase.OnDragOver(args)
+            e.Effect = args.Effect
         End Sub
 
         ' A dragged item is dropped into the open group before the DragDrop handlers run.

@@ -1211,6 +1211,9 @@ Namespace Janus.Windows.Schedule
         Private mNext As Integer
 
         Protected Overrides Sub OnBeginPrint(ByVal e As PrintEventArgs)
+            ' Mono's preview control leaves its preview controller on the document it previewed: a Print
+            ' that is not the preview control's own goes to the printer again.
+            If PrintController.IsPreview AndAlso Not Array.Exists(New Diagnostics.StackTrace().GetFrames(), Function(f) f.GetMethod().DeclaringType Is GetType(PrintPreviewControl)) Then PrintController = New StandardPrintController()
             mLines.Clear()
             mNext = 0
             If Schedule IsNot Nothing Then
