@@ -253,6 +253,9 @@ Partial Public Class frmMainNew
         End If
 
         movwOrganizer = New OrganizerView
+        ' The organizer loads its appointments now, so their reminders come whichever view is shown.
+        movwOrganizer.FormMainInstance = Me
+        movwOrganizer.CreateControl()
         If gobjSettings.ShowOrganizerAtStartup Then ChangeView()
 
         If Not fSplash Is Nothing Then fSplash.Close()

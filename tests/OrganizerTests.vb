@@ -73,11 +73,11 @@ Public Class OrganizerTests
 
     <Fact>
     Public Sub OrganizerShowsTheUsersAppointmentsInEachView()
-        Dim frmMain As frmMainNew = OpenMainWindow()
+        NewDatabase()
         AddRow("Mine", Today.AddHours(10))
         Query("INSERT INTO Organizer (OwnerID, CreatedBy, StartDate, EndDate, Subject) VALUES (?, ?, ?, ?, 'Theirs')",
               gintUserID + 1, gintUserID + 1, Stamp(Today.AddHours(11)), Stamp(Today.AddHours(12)))
-
+        Dim frmMain As frmMainNew = ShowMainWindow()
         Dim view As OrganizerView = ShowOrganizer(frmMain)
         Assert.True(view.Visible)
         Assert.Equal(New String() {"Mine"}, view.Schedule.Appointments.Cast(Of ScheduleAppointment)().Select(Function(a) a.Text).ToArray())
@@ -127,8 +127,9 @@ Public Class OrganizerTests
 
     <Fact>
     Public Sub OpenAndEditAppointmentWithTheHourSelector()
-        Dim frmMain As frmMainNew = OpenMainWindow()
+        NewDatabase()
         AddRow("Dentist", Today.AddHours(9))
+        Dim frmMain As frmMainNew = ShowMainWindow()
         Dim view As OrganizerView = ShowOrganizer(frmMain)
 
         ' A double click on the appointment, which fills the first row of the day.
@@ -161,8 +162,9 @@ Public Class OrganizerTests
 
     <Fact>
     Public Sub MovingTheStartOfAnAppointmentWithAReminderKeepsItsLength()
-        Dim frmMain As frmMainNew = OpenMainWindow()
+        NewDatabase()
         AddRow("Dentist", Today.AddHours(9), Today.AddHours(8.75))
+        Dim frmMain As frmMainNew = ShowMainWindow()
         Dim view As OrganizerView = ShowOrganizer(frmMain)
         MouseDownOn(view.Schedule, MouseButtons.Left, 100, 25)
         Raise(view.Schedule, "OnDoubleClick", EventArgs.Empty)
@@ -177,8 +179,9 @@ Public Class OrganizerTests
 
     <Fact>
     Public Sub DeleteAppointmentOnlyOnceConfirmed()
-        Dim frmMain As frmMainNew = OpenMainWindow()
+        NewDatabase()
         AddRow("Dentist", Today.AddHours(9))
+        Dim frmMain As frmMainNew = ShowMainWindow()
         Dim view As OrganizerView = ShowOrganizer(frmMain)
         MouseDownOn(view.Schedule, MouseButtons.Left, 100, 25)
 
@@ -195,9 +198,10 @@ Public Class OrganizerTests
 
     <Fact>
     Public Sub PrintAndPreviewTheSchedule()
-        Dim frmMain As frmMainNew = OpenMainWindow()
+        NewDatabase()
         Dim tag As String = "Org" & Guid.NewGuid().ToString("N").Substring(0, 6)
         AddRow(tag, Today.AddHours(10))
+        Dim frmMain As frmMainNew = ShowMainWindow()
         Dim view As OrganizerView = ShowOrganizer(frmMain)
         Dim started As Date = Now.AddSeconds(-1)
 
@@ -222,8 +226,9 @@ Public Class OrganizerTests
 
     <Fact>
     Public Sub ReminderShowsWhenDueAndDismissIsKept()
-        Dim frmMain As frmMainNew = OpenMainWindow()
+        NewDatabase()
         AddRow("Dentist", Now.AddMinutes(10), Now.AddMinutes(-1))
+        Dim frmMain As frmMainNew = ShowMainWindow()
         Dim view As OrganizerView = ShowOrganizer(frmMain)
 
         Assert.True(WaitFor(Function() OpenForm(Of frmReminder)() IsNot Nothing, 5))
@@ -240,13 +245,25 @@ Public Class OrganizerTests
     End Sub
 
     <Fact>
+    Public Sub ReminderShowsFromTheStartOnTheContactsView()
+        NewDatabase()
+        AddRow("Dentist", Now.AddMinutes(10), Now.AddSeconds(2))
+        Dim frmMain As frmMainNew = ShowMainWindow()
+        Assert.True(WaitFor(Function() OpenForm(Of frmReminder)() IsNot Nothing, 10))
+        Assert.Equal("Dentist", OpenForm(Of frmReminder)().lvwReminders.Items(0).Text)
+        Assert.False(frmMain.CurrentViewIsOrganizer)
+        frmMain.Close()
+    End Sub
+
+    <Fact>
     Public Sub ReminderWindowSnoozeOpenDeleteAndDismissAll()
-        Dim frmMain As frmMainNew = OpenMainWindow()
+        NewDatabase()
         Dim later As Date = Now.AddSeconds(8)
         AddRow("A", Now.AddMinutes(10), Now.AddMinutes(-1))
         AddRow("B", Now.AddMinutes(20), Now.AddMinutes(-1))
         AddRow("C", Now.AddMinutes(30), later)
         AddRow("D", Now.AddMinutes(40), later)
+        Dim frmMain As frmMainNew = ShowMainWindow()
         Dim view As OrganizerView = ShowOrganizer(frmMain)
         Assert.True(WaitFor(Function() OpenForm(Of frmReminder)() IsNot Nothing AndAlso OpenForm(Of frmReminder)().lvwReminders.Items.Count = 2, 5))
         Dim frm As frmReminder = OpenForm(Of frmReminder)()
@@ -323,9 +340,10 @@ Public Class OrganizerTests
 
     <Fact>
     Public Sub RightClickedAppointmentIsTheOneDeletedFromTheContextMenu()
-        Dim frmMain As frmMainNew = OpenMainWindow()
+        NewDatabase()
         AddRow("Dentist", Today.AddHours(9))
         AddRow("Lunch", Today.AddHours(10))
+        Dim frmMain As frmMainNew = ShowMainWindow()
         Dim view As OrganizerView = ShowOrganizer(frmMain)
         MouseDownOn(view.Schedule, MouseButtons.Left, 100, 25)
         Dim y As Integer = Enumerable.Range(0, view.Schedule.Height).First(Function(i) view.Schedule.GetAppointmentAt(100, i)?.Text = "Lunch")

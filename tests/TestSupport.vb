@@ -32,6 +32,11 @@ Module TestSupport
     ''' </summary>
     Function OpenMainWindow() As frmMainNew
         NewDatabase()
+        Return ShowMainWindow()
+    End Function
+
+    ''' <summary>The main window opened on the data file made last, as the program opens it after start-up.</summary>
+    Function ShowMainWindow() As frmMainNew
         Dim frmMain As New frmMainNew
         frmMain.Show()
         Application.DoEvents()
