@@ -7,11 +7,6 @@ Imports Janus.Windows.Schedule
 ''' </summary>
 Public Class OrganizerTests
 
-    ''' <summary>The organizer settings as start-up reads them.</summary>
-    Public Sub New()
-        gobjSettings.ReadSettings()
-    End Sub
-
     ''' <summary>Shows the organizer through the View menu and returns it.</summary>
     Private Function ShowOrganizer(ByVal frmMain As frmMainNew) As OrganizerView
         frmMain.mnuShowHideOrganizer.PerformClick()

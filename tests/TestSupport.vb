@@ -8,6 +8,8 @@ Module TestSupport
     Public Const ProgramKey As String = "Software\Melvivik Systems\FiLO XP"
 
     Function NewDatabase() As String
+        ' The settings as start-up reads them, before it opens the data file.
+        gobjSettings.ReadSettings()
         Dim strFolder As String = IO.Path.Combine(IO.Path.GetTempPath(), "filo-" & Guid.NewGuid().ToString("N"))
         Dim strFile As String = IO.Path.Combine(strFolder, "Filo.dat")
         Dim info As New ProcessStartInfo("sqlite3", """" & strFile & """")
