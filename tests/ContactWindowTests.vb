@@ -232,14 +232,15 @@ Public Class ContactWindowTests
                          Sub() Raise(frmMain.ButtonBar1, "OnDragDrop", New DragEventArgs(data, intKeyState, pt.X, pt.Y, DragDropEffects.All, DragDropEffects.Move)))
     End Function
 
-    ''' <summary>Presses (xdotool's keydown) or releases (keyup) Ctrl on the keyboard, and waits until the program sees it.</summary>
-    Private Shared Sub CtrlKey(ByVal strAction As String)
-        Process.Start("xdotool", strAction & " ctrl").WaitForExit()
+    ''' <summary>Presses (xdotool's keydown) or releases (keyup) Ctrl in the window, and waits until the program sees it.</summary>
+    Private Shared Sub CtrlKey(ByVal frmMain As frmMainNew, ByVal strAction As String)
+        Process.Start("xdotool", strAction & " --window " & frmMain.Handle.ToInt64() & " ctrl").WaitForExit()
         For i As Integer = 1 To 50
             Application.DoEvents()
             If ((Control.ModifierKeys And Keys.Control) <> 0) = (strAction = "keydown") Then Exit Sub
             Threading.Thread.Sleep(20)
         Next
+        Throw New TimeoutException("Ctrl " & strAction)
     End Sub
 
     ''' <summary>
@@ -251,11 +252,11 @@ Public Class ContactWindowTests
         Dim frmMain As frmMainNew = OpenBook()
         AddWorkBook(frmMain)
         frmMain.cmdABC_A.PerformClick()
-        CtrlKey("keydown")
+        CtrlKey(frmMain, "keydown")
         Try
             DragOnto(frmMain, "ADD-3", 0)
         Finally
-            CtrlKey("keyup")
+            CtrlKey(frmMain, "keyup")
         End Try
         Assert.Equal("Adam,Mary,Steve", GridNames(frmMain))
         frmMain.cmdABC_M.PerformClick()
