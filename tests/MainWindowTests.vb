@@ -8,10 +8,9 @@ Imports Janus.Windows.ButtonBar
 Public Class MainWindowTests
     Implements IDisposable
 
-    ''' <summary>Each test starts from the settings a first start reads, as Sub Main reads them.</summary>
+    ''' <summary>Each test starts from fresh settings; NewDatabase reads them as Sub Main does.</summary>
     Public Sub New()
         gobjSettings = New Settings
-        gobjSettings.ReadSettings()
     End Sub
 
     ''' <summary>Forgets the password and the registry values a test leaves behind.</summary>

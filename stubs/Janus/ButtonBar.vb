@@ -439,11 +439,8 @@ Namespace Janus.Windows.ButtonBar
         Protected Overrides Sub OnDragOver(ByVal e As DragEventArgs)
             Dim grp As ButtonBarGroup = TryCast(HitTest(PointToClient(New Point(e.X, e.Y))), ButtonBarGroup)
             If grp IsNot Nothing AndAlso grp IsNot mSelectedGroup Then SelectedGroup = grp
-            If e.KeyState <> 0 Then
-                MyBase.OnDragOver(e)
-                Return
-            End If
-            Dim state As Integer = If(MouseButtons = MouseButtons.Right, 2, 1) Or If((ModifierKeys And Keys.Control) <> 0, 8, 0)
+            Dim state As Integer = e.KeyState
+            If state = 0 Then state = If(MouseButtons = MouseButtons.Right, 2, 1) Or If((ModifierKeys And Keys.Control) <> 0, 8, 0)
             Dim args As New DragEventArgs(e.Data, state, e.X, e.Y, e.AllowedEffect, e.Effect)
             MyBase.OnDragOver(args)
             e.Effect = args.Effect
