@@ -48,19 +48,18 @@ Partial Public Class frmPrintPreview
         PrintPreviewControl1.Document = printDocument
         PrintPreviewControl1.AutoZoom = True
         Me.Text = "Print Preview - " & printDocument.DocumentName
-        ' This is the mirror of OnClosed, so the preview opens at the main window's size and
-        ' state.
-        If m_frmMainForm.WindowState = FormWindowState.Normal Then
-            Me.Bounds = m_frmMainForm.Bounds
-        Else
-            Me.WindowState = m_frmMainForm.WindowState
-        End If
         m_frmMainForm.Hide()
         Me.Show()
     End Sub
 
     Private Sub frmPrintPreview_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-
+        ' This is the mirror of OnClosed, so the preview opens at the main window's size and
+        ' state. It is done once loaded, after the form has scaled itself.
+        If m_frmMainForm.WindowState = FormWindowState.Normal Then
+            Me.Bounds = m_frmMainForm.Bounds
+        Else
+            Me.WindowState = m_frmMainForm.WindowState
+        End If
     End Sub
 
     Private Sub tbrMain_ButtonClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.ToolBarButtonClickEventArgs) Handles tbrMain.ButtonClick

@@ -203,8 +203,16 @@ Public Class OrganizerTests
         SideBar(view, "Print")
         Assert.True(WaitFor(Function() PrintedTexts(started).Any(Function(text) text.Contains(tag)), 20))
 
+        ' The main window keeps its place and size through any number of previews.
+        Dim bounds As Drawing.Rectangle = frmMain.Bounds
         view.CM_Org_PrintPreview.PerformClick()
         Dim frmPreview As frmPrintPreview = OpenForm(Of frmPrintPreview)()
+        ToolBarClick(frmPreview.tbrMain, "Close")
+        Assert.True(WaitFor(Function() frmPreview.IsDisposed AndAlso frmMain.Visible, 5))
+        Assert.Equal(bounds, frmMain.Bounds)
+
+        view.CM_Org_PrintPreview.PerformClick()
+        frmPreview = OpenForm(Of frmPrintPreview)()
         Assert.Same(view.SchedulePrintDocument1, frmPreview.PrintPreviewControl1.Document)
         Assert.False(frmMain.Visible)
         Assert.True(WaitFor(Function() view.SchedulePrintDocument1.PrintController.IsPreview, 5))
@@ -213,6 +221,7 @@ Public Class OrganizerTests
         Dim printed As Func(Of Integer) = Function() PrintedTexts(started).Where(Function(text) text.Contains(tag)).Count()
         ToolBarClick(frmPreview.tbrMain, "Print")
         Assert.True(WaitFor(Function() frmPreview.IsDisposed AndAlso frmMain.Visible, 5))
+        Assert.Equal(bounds, frmMain.Bounds)
         Assert.True(WaitFor(Function() printed() = 2, 20))
         SideBar(view, "Print")
         Assert.True(WaitFor(Function() printed() = 3, 20))
