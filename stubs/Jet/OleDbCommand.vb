@@ -64,7 +64,7 @@ Namespace Global.System.Data.OleDb
         End Function
 
         ' Rewrites, outside quoted literals: DELETE * FROM, & concatenation, chr() and UCase(),
-        ' #m/d/yyyy# dates. Text dates in the current culture that go into a Date/Time column (an
+        ' @@IDENTITY, #m/d/yyyy# dates. Text dates in the current culture that go into a Date/Time column (an
         ' INSERT's VALUES item or "column = '...'") become ISO text, and '' becomes NULL, as Jet
         ' converts them on the way in. dateMarkers gets the indexes of the ? markers that fill a
         ' Date/Time column in an INSERT.
@@ -95,6 +95,7 @@ Namespace Global.System.Data.OleDb
                     text = text.Replace("&", "||")
                     text = Regex.Replace(text, "\bchr\(", "char(", RegexOptions.IgnoreCase)
                     text = Regex.Replace(text, "\bucase\(", "upper(", RegexOptions.IgnoreCase)
+                    text = Regex.Replace(text, "@@IDENTITY\b", "last_insert_rowid()", RegexOptions.IgnoreCase)
                     text = Regex.Replace(text, "#(\d{1,2})/(\d{1,2})/(\d{4})#",
                                          Function(m) "'" & New Date(CInt(m.Groups(3).Value), CInt(m.Groups(1).Value), CInt(m.Groups(2).Value)).ToString(IsoDate, CultureInfo.InvariantCulture) & "'")
                     parts(i) = text
