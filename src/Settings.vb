@@ -346,11 +346,15 @@ Friend Class Settings
         Dim regkeyOrganizer As RegistryKey
         Try
             ' Name, company, prefixes, country, area code and the dialer choice are machine-wide
-            ' and live under HKEY_LOCAL_MACHINE. When the key is absent, it is created and the
-            ' defaults below are used.
-            regkey = Registry.LocalMachine.OpenSubKey("Software\Melvivik Systems\FiLO XP", True)
+            ' and live under HKEY_LOCAL_MACHINE. The key is opened read-only. When it is absent,
+            ' creating it is attempted (this needs sufficient rights) and the defaults below are used.
+            regkey = Registry.LocalMachine.OpenSubKey("Software\Melvivik Systems\FiLO XP", False)
             If regkey Is Nothing Then
-                Registry.LocalMachine.CreateSubKey("Software\Melvivik Systems\FiLO XP")
+                Try
+                    Registry.LocalMachine.CreateSubKey("Software\Melvivik Systems\FiLO XP")
+                Catch exAccess As UnauthorizedAccessException
+                Catch exSecurity As System.Security.SecurityException
+                End Try
                 RegisteredUser = "Your Name"
                 RegisteredCompany = ""
                 DialingPrefix = ""
@@ -381,7 +385,7 @@ Friend Class Settings
             regkeyUser = Registry.CurrentUser.OpenSubKey("Software\Melvivik Systems\FiLO XP", True)
             If regkeyUser Is Nothing Then
                 Registry.CurrentUser.CreateSubKey("Software\Melvivik Systems\FiLO XP")
-                DataPath = "C:\Program Files\ & gstrConstCompanyName & \FiLO XP\"
+                DataPath = ""
                 AlternateNetworkPrefix = ""
                 AlternateNetworkName = ""
                 LogPhoneCalls = True
