@@ -355,6 +355,7 @@ Partial Public Class frmAddressNew
             Next objRow
 
         Catch e1 As Exception
+            e.Cancel = True
             HandleException(e1, True)
         Finally
             ' Closes and disposes the connection only if it was opened.
