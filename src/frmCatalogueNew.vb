@@ -407,6 +407,7 @@ Public Class frmCatalogueNew
             If bFound = 0 Then
 
                 'This is a match so add it as a parent node
+                oCurrent = New TreeNode
                 oCurrent.Text = sLeft
                 oCurrent.ImageIndex = 0
                 oCurrent.SelectedImageIndex = 0
@@ -580,6 +581,11 @@ Public Class frmCatalogueNew
                 ' A saved .url node's Tag is its MeID, used as ParentID in the link table. If
                 ' several link rows match, the last one read wins.
                 If UCase(Strings.Right(e.Node.Text, 3)) = "URL" Then
+                    ' In scan mode the Tag holds the URL text itself.
+                    If blnShowExisting = False Then
+                        OpenWithDesktop(CStr(e.Node.Tag))
+                        Exit Try
+                    End If
                     If mblnNotesItem Then
                         strSQL = "SELECT [Link] FROM [IntCatLink_Notes] WHERE [ParentID] = " & CInt(e.Node.Tag)
                     Else
@@ -636,8 +642,9 @@ Public Class frmCatalogueNew
     End Sub
 
     ''' <summary>
-    ''' Copies an indented text listing of every saved row to the clipboard. Sorting by Name puts
-    ''' each folder directly before its contents.
+    ''' Copies an indented text listing of every saved row to the clipboard, but the first, which
+    ''' holds the root base path (as in ReadData). Sorting by Name puts each folder directly before
+    ''' its contents.
     ''' </summary>
     Private Sub ExportContents()
         Dim myDa As OleDbDataAdapter
@@ -657,10 +664,12 @@ Public Class frmCatalogueNew
             If mblnNotesItem Then
                 strSQL = "SELECT [Name], [Folder] FROM [IntCat_Notes] WHERE [ForeignKey] = " & _
                     CInt(frmMainForm.GridEX1.GetValue(frmMainForm.GridEX1.RootTable.Columns.Item("MeID"))) & _
+                    " AND [MeID] > (SELECT MIN([MeID]) FROM [IntCat_Notes] AS [Root] WHERE [Root].[ForeignKey] = [IntCat_Notes].[ForeignKey])" & _
                     " ORDER BY [Name], [Folder] ASC"
             Else
                 strSQL = "SELECT [Name], [Folder] FROM [IntCat_Contacts] WHERE [ForeignKey] = " & _
                     CInt(frmMainForm.GridEX1.GetValue(frmMainForm.GridEX1.RootTable.Columns.Item("MeID"))) & _
+                    " AND [MeID] > (SELECT MIN([MeID]) FROM [IntCat_Contacts] AS [Root] WHERE [Root].[ForeignKey] = [IntCat_Contacts].[ForeignKey])" & _
                     " ORDER BY [Name], [Folder] ASC"
             End If
             myDa = New OleDbDataAdapter(strSQL, gstrConString)
