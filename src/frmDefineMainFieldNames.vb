@@ -148,7 +148,11 @@ Public Class frmDefineMainFieldNames
                 mblnNewRecord = False
             End If
 
-            rowTemp1 = dsMain.Tables(0).Rows(0)
+            If mblnNewRecord = True Then
+                rowTemp1 = dsMain.Tables(0).NewRow()
+            Else
+                rowTemp1 = dsMain.Tables(0).Rows(0)
+            End If
 
             If mblnIsAnAddressBook = True Then
 
@@ -320,7 +324,7 @@ Public Class frmDefineMainFieldNames
                 ' Each entry is trimmed, and a blank entry is saved as the default name. The text
                 ' boxes cap entries at 20 characters. IIf evaluates both branches, which costs
                 ' nothing here because both are plain strings.
-                cmdMain.Parameters.AddWithValue("@MainField1Name", IIf(Trim(txtFld1.Text) <> "", Trim(txtFld1.Text), "City, State"))
+                cmdMain.Parameters.AddWithValue("@MainField1Name", IIf(Trim(txtFld1.Text) <> "", Trim(txtFld1.Text), "City/State"))
                 cmdMain.Parameters.AddWithValue("@MainField2Name", IIf(Trim(txtFld2.Text) <> "", Trim(txtFld2.Text), "Country"))
                 cmdMain.Parameters.AddWithValue("@MainField3Name", IIf(Trim(txtFld3.Text) <> "", Trim(txtFld3.Text), "Post Code/Zip"))
                 cmdMain.Parameters.AddWithValue("@MainField4Name", IIf(Trim(txtFld4.Text) <> "", Trim(txtFld4.Text), "Tel Home 1"))
