@@ -23,6 +23,7 @@ Public Class frmDeleteGroupNew
 
     Private Sub frmDeleteGroupNew_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         FillCombos()
+        TabControl1_Click(Me, System.EventArgs.Empty)
     End Sub
 
     Private Sub FillCombos()
@@ -76,15 +77,15 @@ Public Class frmDeleteGroupNew
         End Try
     End Sub
 
-    Private Sub TabControl1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles TabControl1.Click
+    Private Sub TabControl1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles TabControl1.Click, TabControl1.SelectedIndexChanged
         ' Delete is enabled only when the list on the chosen tab has entries.
-        If TabControl1.SelectedTab.Name Is "tabAddGroup" Then
+        If TabControl1.SelectedTab.Name = "tabAddGroup" Then
             If cboAddGroup.Items.Count <= 0 Then
                 Me.cmdDelete.Enabled = False
             Else
                 Me.cmdDelete.Enabled = True
             End If
-        ElseIf TabControl1.SelectedTab.Name Is "tabNoteGroup" Then
+        ElseIf TabControl1.SelectedTab.Name = "tabNoteGroup" Then
             If cboNotesGroup.Items.Count <= 0 Then
                 Me.cmdDelete.Enabled = False
             Else
