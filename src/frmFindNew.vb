@@ -433,11 +433,10 @@ Public Class frmFindNew
                 Next
 
                 If blnItemFound = False Then
-                    ' With more than 8 entries, the list is rebuilt from the saved registry values
-                    ' starting at Item1 before the new term goes to the top. The saved text is put
-                    ' back from txt1 first, because the reload clears the list.
+                    ' With more than 8 entries, the oldest entry is removed before the new term
+                    ' goes to the top. The text is set from txt1 first.
                     If cmbFind_1.Items.Count > 8 Then
-                        ReadNotesSearchItems(1)
+                        cmbFind_1.Items.RemoveAt(cmbFind_1.Items.Count - 1)
                     End If
                     cmbFind_1.Text = txt1
                     cmbFind_1.Items.Insert(0, cmbFind_1.Text)
@@ -448,6 +447,8 @@ Public Class frmFindNew
                 System.Windows.Forms.Cursor.Current = Cursors.Default
             End If
         Catch exp As Exception
+            System.Windows.Forms.Cursor.Current = Cursors.Default
+            cmdFindNext.Enabled = True
             HandleException(exp, True)
         Finally
             If Not dsRefernences Is Nothing Then
@@ -582,10 +583,10 @@ Public Class frmFindNew
                 Next
 
                 If blnItemFound = False Then
-                    ' Same history rule as notes: over 8 entries, reload from Item1, then insert
-                    ' the trimmed term at index 0.
+                    ' Same history rule as notes: over 8 entries, the oldest is removed, then the
+                    ' trimmed term is inserted at index 0.
                     If cmbFind_0.Items.Count > 8 Then
-                        ReadAddressSearchItems(1)
+                        cmbFind_0.Items.RemoveAt(cmbFind_0.Items.Count - 1)
                     End If
                     cmbFind_0.Text = txt1
                     cmbFind_0.Items.Insert(0, cmbFind_0.Text)
@@ -597,6 +598,7 @@ Public Class frmFindNew
             End If
         Catch exp As Exception
             System.Windows.Forms.Cursor.Current = Cursors.Default
+            cmdFindNext.Enabled = True
             HandleException(exp, True)
         Finally
             If Not dsRefernences Is Nothing Then
@@ -758,7 +760,7 @@ Public Class frmFindNew
                 If blnItemFound = False Then
                     ' Same history rule as the other tabs, using the CatalogueSearch key.
                     If cmbFind_2.Items.Count > 8 Then
-                        ReadCatalogueSearchItems(1)
+                        cmbFind_2.Items.RemoveAt(cmbFind_2.Items.Count - 1)
                     End If
                     cmbFind_2.Text = txt2
                     cmbFind_2.Items.Insert(0, cmbFind_2.Text)
@@ -769,6 +771,8 @@ Public Class frmFindNew
                 System.Windows.Forms.Cursor.Current = Cursors.Default
             End If
         Catch exp As Exception
+            System.Windows.Forms.Cursor.Current = Cursors.Default
+            cmdFindNext.Enabled = True
             HandleException(exp, True)
         Finally
             If Not mdsNotes Is Nothing Then
