@@ -100,12 +100,13 @@ Partial Public Class frmGroupEmail
             mrdrReader = mcmdMyCommand.ExecuteReader
 
             Do While mrdrReader.Read
-                ' Saved members are found by exact display name. The ID check below stops a
-                ' different contact with the same name from being ticked.
-                mintCount = chkLstNames.FindStringExact(CStr(mrdrReader.Item("Name")))
-                If CType(chkLstNames.Items(mintCount), NamedObject).Value = mrdrReader.Item("ContactsID") Then
-                    Me.chkLstNames.SetItemChecked(mintCount, True)
-                End If
+                ' Saved members are found by contact ID, so contacts that share a display name
+                ' are each matched to their own row.
+                For mintCount = 0 To chkLstNames.Items.Count - 1
+                    If CType(chkLstNames.Items(mintCount), NamedObject).Value = mrdrReader.Item("ContactsID") Then
+                        Me.chkLstNames.SetItemChecked(mintCount, True)
+                    End If
+                Next
             Loop
 
             ' An empty group leaves only Help and Close usable. Save is already disabled after
@@ -214,7 +215,7 @@ Partial Public Class frmGroupEmail
             Next
 
             ' Drops the trailing "; " separator, so "a@x; b@y; " becomes "a@x; b@y".
-            msbEmailAddress.Remove(msbEmailAddress.Length - 2, 2)
+            If msbEmailAddress.Length >= 2 Then msbEmailAddress.Remove(msbEmailAddress.Length - 2, 2)
             OpenWithDesktop("mailto:" & msbEmailAddress.ToString)
 
         Catch ex As Exception
