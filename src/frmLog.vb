@@ -141,6 +141,7 @@ Public Class frmLog
             Case "SaveClose"               'First save record, then close form
                 If SaveRecord() = False Then
                     MsgBox("The record could not be saved. Please try again later.", MsgBoxStyle.Exclamation)
+                    Exit Sub
                 End If
                 Me.DialogResult = System.Windows.Forms.DialogResult.OK
                 Me.Close()
