@@ -43,16 +43,18 @@ Partial Public Class frmMainNew
     ''' Int16, so a stored width must fit in a Short.
     ''' </summary>
     Private Sub SaveWindowSettings()
+        Dim objAppKey As RegistryKey = Nothing
+
         Try
             Dim regKey As RegistryKey
-            Dim objAppKey As RegistryKey
 
             objAppKey = Registry.CurrentUser.OpenSubKey("Software\Melvivik Systems\FiLO XP\Startup", True)
 
-            ' CreateSubKey's result is not used; the key is opened again with write access so that
+            ' CreateSubKey's result is closed unused; the key is opened again with write access so that
             ' the SetValue calls below succeed.
             If objAppKey Is Nothing Then
                 regKey = Registry.CurrentUser.CreateSubKey("Software\Melvivik Systems\FiLO XP\Startup")
+                regKey.Close()
                 objAppKey = Registry.CurrentUser.OpenSubKey("Software\Melvivik Systems\FiLO XP\Startup", True)
             End If
 
@@ -109,6 +111,10 @@ Partial Public Class frmMainNew
         Catch ex As Exception
             modMain.HandleException(ex, True)
             Exit Sub
+        Finally
+            If Not objAppKey Is Nothing Then
+                objAppKey.Close()
+            End If
         End Try
     End Sub
 
@@ -127,6 +133,7 @@ Partial Public Class frmMainNew
             If objAppKey Is Nothing Then
                 Dim regKey As RegistryKey
                 regKey = Registry.CurrentUser.CreateSubKey("Software\Melvivik Systems\FiLO XP\Startup")
+                regKey.Close()
 
                 objAppKey = Registry.CurrentUser.OpenSubKey("Software\Melvivik Systems\FiLO XP\Startup", True)
 
