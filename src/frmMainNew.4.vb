@@ -227,6 +227,7 @@ SkipAdresses:
 
 
         Catch ex As Exception
+            HandleException(ex, False)
         Finally
             If (Not dr Is Nothing) Then dr.Close()
 
