@@ -435,6 +435,10 @@ Partial Public Class frmMainNew
 
             Catch ex As Exception
                 Call HandleException(ex, False)
+            Finally
+                If Not myStream Is Nothing Then
+                    myStream.Close()
+                End If
             End Try
         End If
     End Sub
