@@ -42,7 +42,8 @@ Partial Public Class frmMainNew
                 tempItem = tempGroup.Items.Item(sender.index)
                 CopyMoveNotes(tempItem, "MOVE")
             End If
-        Catch
+        Catch exError As Exception
+            HandleException(exError, True)
         End Try
     End Sub
 
@@ -60,7 +61,7 @@ Partial Public Class frmMainNew
         Try
             GridEXRowCount = GridEX1.SelectedItems.Count
             ' An empty selection or a "No" answer ends the method before the connection is opened.
-            If (GridEXRowCount = 0) Or (GetConfirmation(strDestinationListItem, strCopyOrMove) = False) Then
+            If (GridEXRowCount = 0) OrElse (GetConfirmation(strDestinationListItem, strCopyOrMove) = False) Then
                 Exit Sub
             End If
 
@@ -181,7 +182,7 @@ Partial Public Class frmMainNew
 
         Try
             GridEXRowCount = GridEX1.SelectedItems.Count
-            If (GridEXRowCount = 0) Or (GetConfirmation(strDestinationListItem, strCopyOrMove) = False) Then
+            If (GridEXRowCount = 0) OrElse (GetConfirmation(strDestinationListItem, strCopyOrMove) = False) Then
                 Exit Sub
             End If
 
