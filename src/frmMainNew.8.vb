@@ -99,8 +99,8 @@ Partial Public Class frmMainNew
                 '"Contacts/Notes" is clicked 
 
                 For Each objControl As Control In pnlRightGridAbcContainer.Controls
-                    ' Hides any ScheduleView in the shared panel so it does not cover the grid.
-                    If objControl.Name = "ScheduleView" Then objControl.Visible = False
+                    ' Hides the organizer in the shared panel so it does not cover the grid.
+                    If objControl.Name = "OrganizerView" Then objControl.Visible = False
                 Next
 
                 m_strCurrentFormTextForOrganizer = Me.Text
@@ -118,7 +118,7 @@ Partial Public Class frmMainNew
                     End If
                 End If
 
-                lblCaption.Text = " " & ButtonBar1.SelectedItem.Text
+                If ButtonBar1.SelectedItem Is Nothing Then lblCaption.Text = "" Else lblCaption.Text = " " & ButtonBar1.SelectedItem.Text
 
                 ' Button 14 is labelled with the view it switches to, not the one showing.
                 ToolBar.Buttons(14).ToolTipText = "Organizer"
@@ -157,7 +157,7 @@ Partial Public Class frmMainNew
                 Else
 
                     For Each objControl As Control In pnlRightGridAbcContainer.Controls
-                        If objControl.Name = "ScheduleView" Then objControl.Visible = False
+                        If objControl.Name = "OrganizerView" Then objControl.Visible = True
                     Next
 
                     lblCaption.Text = " " & Format(movwOrganizer.Calendar.CurrentDate, "Long Date") & " - Organizer"
