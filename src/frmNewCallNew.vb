@@ -111,7 +111,7 @@ Public Class frmNewCallNew
 
         Dim lobjDDial As New DDialCtl
         Try
-            If Trim(Me.lblName.Text) = "" Then
+            If Trim(cmbNumber.Text) = "" Then
                 MsgBox("Please enter a telephone number first.", MsgBoxStyle.Information)
             Else
                 lobjDDial.DialPropertiesNumber(cmbNumber.Text)
