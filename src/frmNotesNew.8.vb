@@ -16,7 +16,7 @@ Partial Public Class frmNotesNew
             If objSubKey Is Nothing Then
                 ' A new key has no values, so the window keeps its designer size and every lookup
                 ' below falls back to its default.
-                Registry.CurrentUser.CreateSubKey("Software\Melvivik Systems\FiLO XP\Notes")
+                Registry.CurrentUser.CreateSubKey("Software\Melvivik Systems\FiLO XP\Notes").Close()
 
                 objSubKey = Registry.CurrentUser.OpenSubKey( _
                                     "Software\Melvivik Systems\FiLO XP\Notes", True)
@@ -344,6 +344,7 @@ Partial Public Class frmNotesNew
                 cmdLocal.Dispose()
             Next
         Catch ex As Exception
+            e.Cancel = True
             Call HandleException(ex, True)
         Finally
             If Not cnnLocal Is Nothing AndAlso cnnLocal.State = ConnectionState.Open Then cnnLocal.Close() : cnnLocal.Dispose()
