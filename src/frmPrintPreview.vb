@@ -39,6 +39,7 @@ Partial Public Class frmPrintPreview
 
         m_frmMainForm.Show()
 
+        MyBase.OnClosed(e)
     End Sub
 
     ''' <summary>
@@ -96,6 +97,7 @@ Partial Public Class frmPrintPreview
                 If PageSetupDialog.ShowDialog(Me) = DialogResult.OK Then
                     printDoc = PrintPreviewControl1.Document
                     PrintPreviewControl1.Document = printDoc
+                    PrintPreviewControl1.InvalidatePreview()
                 End If
 
             Case "Print"
