@@ -100,7 +100,7 @@ Partial Class frmProtectNew
         Me.HelpProvider1.SetHelpString(Me.cmdCancel, "")
         Me.HelpProvider1.SetHelpKeyword(Me.cmdCancel, "")
         Me.HelpProvider1.SetHelpNavigator(Me.cmdCancel, System.Windows.Forms.HelpNavigator.AssociateIndex)
-        Me.cmdCancel.Location = New System.Drawing.Point(200, 264)
+        Me.cmdCancel.Location = New System.Drawing.Point(160, 264)
         Me.cmdCancel.Name = "cmdCancel"
         Me.HelpProvider1.SetShowHelp(Me.cmdCancel, True)
         Me.cmdCancel.Size = New System.Drawing.Size(80, 24)
@@ -175,7 +175,7 @@ Partial Class frmProtectNew
         Me.HelpProvider1.SetHelpString(Me.cmdProtect, "")
         Me.HelpProvider1.SetHelpKeyword(Me.cmdProtect, "")
         Me.HelpProvider1.SetHelpNavigator(Me.cmdProtect, System.Windows.Forms.HelpNavigator.AssociateIndex)
-        Me.cmdProtect.Location = New System.Drawing.Point(152, 264)
+        Me.cmdProtect.Location = New System.Drawing.Point(72, 264)
         Me.cmdProtect.Name = "cmdProtect"
         Me.HelpProvider1.SetShowHelp(Me.cmdProtect, True)
         Me.cmdProtect.Size = New System.Drawing.Size(80, 24)
