@@ -139,6 +139,13 @@ Public Class frmReminder
 
     End Sub
 
+    Private Sub frmReminder_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
+        If Not LocalSchedule Is Nothing Then
+            RemoveHandler LocalSchedule.AppointmentChanged, AddressOf LocalSchedule_AppointmentChanged
+            RemoveHandler LocalSchedule.AppointmentRemoved, AddressOf LocalSchedule_AppointmentRemoved
+        End If
+    End Sub
+
     Public Sub AddItem(ByVal app As Janus.Windows.Schedule.ScheduleAppointment)
 
         'only add reminder if does not
@@ -412,12 +419,12 @@ Public Class frmReminder
                 'If the reminder is not due yet or has been switched off
                 If app.Reminder.GetReminderDateTime > Now Or Not app.Reminder.Enabled Then
 
-                    'remove appointment from list view (not from arraylist)
-                    lvwItem.Remove()
+                    'remove appointment from list view and from arraylist
+                    RemoveAppointment(app)
                 End If
                 'select first item in list
                 If lvwReminders.Items.Count > 0 Then
-                    lvwItem.Selected = True
+                    lvwReminders.Items(0).Selected = True
                 End If
 
             Catch ex As Exception
