@@ -203,23 +203,49 @@ Public Class frmSaveCatalogueNew
                 End If
 
                 ' Each tree row takes the next MeID after the current maximum. For example, if the
-                ' max is 40, the first row written gets 41. That first row is the root node unless
-                ' its path ends in a backslash. Its Name is overwritten below with the root base
-                ' path.
+                ' max is 40, the first row written gets 41. That first row is the root node, and its
+                ' Name is overwritten below with the root base path.
                 lintNewRecID = mlngBaseIntCatRecID + 1
 
-                ' If the traversal fails, the base record inserted by AddBaseRecord is deleted
-                ' using the ID it stored.
+                ' If the traversal fails, the rows it wrote are deleted, and so is the base record
+                ' that AddBaseRecord inserted. A silent run inserted none, so its record stays.
                 If AddRecords() = False Then
-                    If mblnNotesItem Then
-                        lstrSQL = "DELETE * FROM [References] WHERE [MeID] = " & mlngRecordID
-                    Else
-                        lstrSQL = "DELETE * FROM [Addresses] WHERE [MeID] = " & mlngRecordID
-                    End If
+                    cmdCancel.Enabled = True
+                    Cursor.Current = Cursors.Default
 
+                    If mblnNotesItem Then
+                        lstrSQL = "DELETE * FROM [IntCatLink_Notes] WHERE [ParentID] BETWEEN ? AND ?"
+                    Else
+                        lstrSQL = "DELETE * FROM [IntCatLink_Contacts] WHERE [ParentID] BETWEEN ? AND ?"
+                    End If
                     lcmdIntCatCommand = New OleDb.OleDbCommand(lstrSQL, mconLocal)
+                    lcmdIntCatCommand.Parameters.Add(New OleDb.OleDbParameter("@First", lintNewRecID))
+                    lcmdIntCatCommand.Parameters.Add(New OleDb.OleDbParameter("@Last", mlngBaseIntCatRecID))
                     lcmdIntCatCommand.ExecuteNonQuery()
                     lcmdIntCatCommand.Dispose()
+
+                    If mblnNotesItem Then
+                        lstrSQL = "DELETE * FROM [IntCat_Notes] WHERE [MeID] BETWEEN ? AND ?"
+                    Else
+                        lstrSQL = "DELETE * FROM [IntCat_Contacts] WHERE [MeID] BETWEEN ? AND ?"
+                    End If
+                    lcmdIntCatCommand = New OleDb.OleDbCommand(lstrSQL, mconLocal)
+                    lcmdIntCatCommand.Parameters.Add(New OleDb.OleDbParameter("@First", lintNewRecID))
+                    lcmdIntCatCommand.Parameters.Add(New OleDb.OleDbParameter("@Last", mlngBaseIntCatRecID))
+                    lcmdIntCatCommand.ExecuteNonQuery()
+                    lcmdIntCatCommand.Dispose()
+
+                    If Not mblnSilentRun Then
+                        If mblnNotesItem Then
+                            lstrSQL = "DELETE * FROM [References] WHERE [MeID] = " & mlngRecordID
+                        Else
+                            lstrSQL = "DELETE * FROM [Addresses] WHERE [MeID] = " & mlngRecordID
+                        End If
+
+                        lcmdIntCatCommand = New OleDb.OleDbCommand(lstrSQL, mconLocal)
+                        lcmdIntCatCommand.ExecuteNonQuery()
+                        lcmdIntCatCommand.Dispose()
+                    End If
                     Exit Sub
                 End If
 
@@ -441,9 +467,9 @@ Public Class frmSaveCatalogueNew
         Dim lSubNode As System.Windows.Forms.TreeNode
 
         Try
-            ' A node whose path ends in "\", such as "C:\", gets no row, but its children are
-            ' still walked.
-            If Microsoft.VisualBasic.Right(oRootNode.FullPath, 1) <> "\" Then
+            ' A node whose path ends in "\", such as an unlisted folder's empty placeholder, gets no
+            ' row, but its children are still walked. The root, such as "C:\", always gets one.
+            If oRootNode.Parent Is Nothing OrElse Microsoft.VisualBasic.Right(oRootNode.FullPath, 1) <> "\" Then
                 AddCatalogueRecord(oRootNode)
             End If
             For Each lSubNode In oRootNode.Nodes
