@@ -118,54 +118,56 @@ Module modMain
             If gobjSettings.DataPath <> "" Then
                 gstrConString = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & gobjSettings.DataPath & ";Jet OLEDB:Database Password=<DB_PASSWORD>;"
                 Dim con As New OleDb.OleDbConnection(gstrConString)
-                con.Open()
-                gintUserID = 1
-                gstrUserName = "Alex"
-                gstrUserFullName = "Alex J. Sample"
+                Dim rdr As OleDbDataReader = Nothing
+                Try
+                    con.Open()
+                    gintUserID = 1
+                    gstrUserName = "Alex"
+                    gstrUserFullName = "Alex J. Sample"
 
-                Dim strSQL As String
-                strSQL = "SELECT [Value], [Extra], [Extra1] FROM [IntSetting] WHERE [Name] = 'Password'"
+                    Dim strSQL As String
+                    strSQL = "SELECT [Value], [Extra], [Extra1] FROM [IntSetting] WHERE [Name] = 'Password'"
 
-                Dim olecmd As OleDbCommand
-                olecmd = New OleDbCommand(strSQL, con)
+                    Dim olecmd As OleDbCommand
+                    olecmd = New OleDbCommand(strSQL, con)
 
-                Dim rdr As OleDbDataReader
+                    rdr = olecmd.ExecuteReader
 
-                rdr = olecmd.ExecuteReader
+                    ' If there are several Password rows, the last one wins. If there is none,
+                    ' gstrSysPassword stays Nothing, which compares equal to "", so no password is
+                    ' asked for. Appending "" turns a DBNull value into an empty string.
+                    While rdr.Read()
+                        ' The stored password is kept in upper case, so any comparison against it has
+                        ' to upper-case the entered text as well.
+                        gstrSysPassword = UCase(rdr.Item("Value") & "")
+                        If UCase(rdr.Item("Extra") & "") = "YES" Then
+                            gobjSettings.AskPasswordAtStartUp = True
+                        Else
+                            gobjSettings.AskPasswordAtStartUp = False
+                        End If
 
-                ' If there are several Password rows, the last one wins. If there is none,
-                ' gstrSysPassword stays Nothing, which compares equal to "", so no password is
-                ' asked for. Appending "" turns a DBNull value into an empty string.
-                While rdr.Read()
-                    ' The stored password is kept in upper case, so any comparison against it has
-                    ' to upper-case the entered text as well.
-                    gstrSysPassword = UCase(rdr.Item("Value") & "")
-                    If UCase(rdr.Item("Extra") & "") = "YES" Then
-                        gobjSettings.AskPasswordAtStartUp = True
-                    Else
-                        gobjSettings.AskPasswordAtStartUp = False
+                        If UCase(rdr.Item("Extra1") & "") = "YES" Then
+                            gobjSettings.AskPasswordFromWithin = True
+                        Else
+                            gobjSettings.AskPasswordFromWithin = False
+                        End If
+                    End While
+
+                Finally
+                    If Not (rdr Is Nothing) Then
+                        rdr.Close()
                     End If
 
-                    If UCase(rdr.Item("Extra1") & "") = "YES" Then
-                        gobjSettings.AskPasswordFromWithin = True
-                    Else
-                        gobjSettings.AskPasswordFromWithin = False
+                    If Not (con Is Nothing) Then
+                        If con.State = ConnectionState.Open Then
+                            con.Close()
+                        End If
                     End If
-                End While
-
-                If Not (rdr Is Nothing) Then
-                    rdr.Close()
-                End If
-
-                If Not (con Is Nothing) Then
-                    If con.State = ConnectionState.Open Then
-                        con.Close()
-                    End If
-                End If
+                End Try
                 ' Now ask for the password from the user
                 If gstrSysPassword <> "" And gobjSettings.AskPasswordAtStartUp = True Then
                     Dim fLog As New frmPasswordNew()
-                    If fSplash.Visible = True Then
+                    If fSplash IsNot Nothing AndAlso fSplash.Visible = True Then
                         fSplash.Hide()
                     End If
                     If fLog.LoginSucceeded() = False Then
@@ -348,6 +350,9 @@ Module modMain
             'Get the path from the IDList
             strPath = Space(512)
             ret2 = SHGetPathFromIDList(pidl, strPath)
+            If pidl <> 0 Then
+                System.Runtime.InteropServices.Marshal.FreeCoTaskMem(New IntPtr(pidl))
+            End If
 
             ' The API writes a null-terminated path into the 512-character buffer, so only the
             ' text before the first Chr(0) is kept. When no path is returned, the result is "".
@@ -384,7 +389,7 @@ Module modMain
     Function ReplaceStr(ByRef TextIn As String, ByVal SearchStr As String, _
        ByVal Replacement As String, ByVal CompMode As Short) As String
         Try
-            Dim tmp As String, I As Short
+            Dim tmp As String, I As Integer
             If IsDBNull(TextIn) Then
                 ReplaceStr = ""
                 Exit Function
@@ -413,7 +418,6 @@ Module modMain
         Try
             Dim strPath As String
             strPath = System.IO.Path.GetDirectoryName([Assembly].GetExecutingAssembly().Location)
-            sw = System.IO.File.AppendText(strPath & "\ErrorLog.txt")
             If blnShowMessage Then
                 Dim strMessage As String
                 strMessage = "An unhandled exception has ocurred. Requested action cannot be performed."
@@ -427,6 +431,7 @@ Module modMain
                 fExcepMsg.ShowDialog()
                 fExcepMsg.Dispose()
             End If
+            sw = System.IO.File.AppendText(strPath & "\ErrorLog.txt")
             ' Each entry is a timestamp line with the product version, then the full exception
             ' text, then a blank line.
             sw.WriteLine(Format(Now(), "dd-MMM-yyyy   hh:mm:ss tt") & "  (Program Version: " & Application.ProductVersion & ")")
