@@ -215,7 +215,7 @@ Module modRTF
             ElseIf fmtStyle = "U" Then
                 ' Toggle Underline.
                 ' Add Underline to current style.
-                fntStyle = txtBox.SelectionFont.Bold Or txtBox.SelectionFont.Italic Or txtBox.SelectionFont.Underline Or txtBox.SelectionFont.Strikeout
+                fntStyle = FontStyle.Bold Xor FontStyle.Italic Xor FontStyle.Underline Xor FontStyle.Strikeout
 
                 ' Set the button's status to "pushed", then "released".
                 btnB.Pushed = True          ' Avoids blinking.
@@ -252,7 +252,7 @@ Module modRTF
             ElseIf fmtStyle = "I" Then
                 ' Toggle Italic.
                 ' Add Italic to current style.
-                fntStyle = txtBox.SelectionFont.Bold Or txtBox.SelectionFont.Italic Or txtBox.SelectionFont.Underline Or txtBox.SelectionFont.Strikeout
+                fntStyle = FontStyle.Bold Xor FontStyle.Italic Xor FontStyle.Underline Xor FontStyle.Strikeout
 
                 ' Set the button's status to "pushed", then "released".
                 btnB.Pushed = True          ' Avoids blinking.
