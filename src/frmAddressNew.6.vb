@@ -121,7 +121,7 @@ Partial Public Class frmAddressNew
                     objTempCommand.ExecuteNonQuery()
                     ' The extra fields and the log are kept under the new row's id, and a later save
                     ' updates that row. The main grid is reloaded to show it.
-                    lngRecordID = LastMeID("Addresses", conTemp)
+                    lngRecordID = LastMeID(conTemp)
                     blnNewRecord = False
                     frmMainForm.OwnButtonBarItemClickEventHandler(frmMainForm.ButtonBar1.SelectedItem, False)
                 End If

@@ -112,7 +112,7 @@ Partial Public Class frmNotesNew
                 dbCommand.ExecuteNonQuery()
                 ' The extra fields and the log are kept under the new row's id, and a later save
                 ' updates that row. The main grid is reloaded to show it.
-                lngRecordID = LastMeID("References", dbConnection)
+                lngRecordID = LastMeID(dbConnection)
                 blnNewRecord = False
                 frmMainForm.OwnButtonBarItemClickEventHandler(frmMainForm.ButtonBar1.SelectedItem, False)
             End If

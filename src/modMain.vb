@@ -669,10 +669,10 @@ Module modMain
     End Function
 
     ''' <summary>
-    ''' The MeID of the row just inserted into strTable: autonumbers only grow, so it is the highest.
+    ''' The MeID of the row just inserted on this connection, the identity its INSERT generated.
     ''' </summary>
-    Public Function LastMeID(ByVal strTable As String, ByVal con As OleDbConnection) As Integer
-        Dim rdr As OleDbDataReader = New OleDbCommand("SELECT Max([MeID]) FROM [" & strTable & "]", con).ExecuteReader()
+    Public Function LastMeID(ByVal con As OleDbConnection) As Integer
+        Dim rdr As OleDbDataReader = New OleDbCommand("SELECT @@IDENTITY", con).ExecuteReader()
         rdr.Read()
         LastMeID = rdr.GetValue(0)
         rdr.Close()
