@@ -230,6 +230,7 @@ Partial Public Class frmMainNew
             StatusBar1.Panels(1).Text = CType(NumOfItems, String) & " Item(s)"
 
         Catch ex As Exception
+            e.Cancel = True
             Call HandleException(ex, True)
         Finally
 
