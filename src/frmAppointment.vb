@@ -81,9 +81,9 @@ Public Class frmAppointment
                 If NoErrors() Then
                     If SaveRecord() = False Then
                         MsgBox("The record could not be saved. Please try again.", MsgBoxStyle.Exclamation)
+                        Exit Sub
                     End If
-                    ' The window closes after a failed save as well, once the message is shown. It
-                    ' stays open only when NoErrors rejects the input.
+                    ' The window stays open after a failed save, or when NoErrors rejects the input.
                     Me.Close()
                 End If
             Case "Cut"
