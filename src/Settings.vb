@@ -351,7 +351,7 @@ Friend Class Settings
             regkey = Registry.LocalMachine.OpenSubKey("Software\Melvivik Systems\FiLO XP", False)
             If regkey Is Nothing Then
                 Try
-                    Registry.LocalMachine.CreateSubKey("Software\Melvivik Systems\FiLO XP")
+                    Registry.LocalMachine.CreateSubKey("Software\Melvivik Systems\FiLO XP").Close()
                 Catch exAccess As UnauthorizedAccessException
                 Catch exSecurity As System.Security.SecurityException
                 End Try
@@ -384,7 +384,7 @@ Friend Class Settings
             ' per-user and live under HKEY_CURRENT_USER.
             regkeyUser = Registry.CurrentUser.OpenSubKey("Software\Melvivik Systems\FiLO XP", True)
             If regkeyUser Is Nothing Then
-                Registry.CurrentUser.CreateSubKey("Software\Melvivik Systems\FiLO XP")
+                Registry.CurrentUser.CreateSubKey("Software\Melvivik Systems\FiLO XP").Close()
                 DataPath = ""
                 AlternateNetworkPrefix = ""
                 AlternateNetworkName = ""
@@ -500,12 +500,12 @@ Friend Class Settings
 
             '- global settings
             regkey = Registry.LocalMachine.OpenSubKey("Software\Melvivik Systems\FiLO XP", True)
-            ' The key returned by CreateSubKey is not kept, so the key is reopened writable before
+            ' The key returned by CreateSubKey is closed, so the key is reopened writable before
             ' values are set. Writing under HKEY_LOCAL_MACHINE fails without sufficient rights.
             ' That exception goes to the handler, and the per-user and Organizer keys are then not
             ' written.
             If regkey Is Nothing Then
-                Registry.LocalMachine.CreateSubKey("Software\Melvivik Systems\FiLO XP")
+                Registry.LocalMachine.CreateSubKey("Software\Melvivik Systems\FiLO XP").Close()
                 regkey = Registry.LocalMachine.OpenSubKey("Software\Melvivik Systems\FiLO XP", True)
             End If
             With regkey
@@ -522,7 +522,7 @@ Friend Class Settings
             '- user specific settings
             regkeyUser = Registry.CurrentUser.OpenSubKey("Software\Melvivik Systems\FiLO XP", True)
             If regkeyUser Is Nothing Then
-                Registry.CurrentUser.CreateSubKey("Software\Melvivik Systems\FiLO XP")
+                Registry.CurrentUser.CreateSubKey("Software\Melvivik Systems\FiLO XP").Close()
                 regkeyUser = Registry.CurrentUser.OpenSubKey("Software\Melvivik Systems\FiLO XP", True)
             End If
             With regkeyUser
@@ -541,7 +541,7 @@ Friend Class Settings
             '- Organizer settings
             regkeyOrganizer = Registry.CurrentUser.OpenSubKey("Software\Melvivik Systems\FiLO XP\Organizer", True)
             If regkeyOrganizer Is Nothing Then
-                Registry.CurrentUser.CreateSubKey("Software\Melvivik Systems\FiLO XP\Organizer")
+                Registry.CurrentUser.CreateSubKey("Software\Melvivik Systems\FiLO XP\Organizer").Close()
                 regkeyOrganizer = Registry.CurrentUser.OpenSubKey("Software\Melvivik Systems\FiLO XP\Organizer", True)
             End If
             With regkeyOrganizer

@@ -582,7 +582,7 @@ Partial Public Class frmAddressNew
                 ' OpenSubKey after CreateSubKey reopens the key with write access. If either call
                 ' fails, objRegKey stays Nothing, the first SetValue throws and is handled, and
                 ' the Finally skips the close.
-                Microsoft.Win32.Registry.CurrentUser.CreateSubKey("Software\Example Vendor\FiLO XP\Contacts")
+                Microsoft.Win32.Registry.CurrentUser.CreateSubKey("Software\Example Vendor\FiLO XP\Contacts").Close()
                 objRegKey = Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\Example Vendor\FiLO XP\Contacts", True)
             End If
 
@@ -628,7 +628,7 @@ Partial Public Class frmAddressNew
             ' A newly created key skips state and bounds, so the form keeps its designed size. The
             ' reads below then find no values and fall back to their defaults.
             If objRegKey Is Nothing Then      ' Create the key if it doesn't exist
-                Microsoft.Win32.Registry.CurrentUser.CreateSubKey("Software\Example Vendor\FiLO XP\Contacts")
+                Microsoft.Win32.Registry.CurrentUser.CreateSubKey("Software\Example Vendor\FiLO XP\Contacts").Close()
                 objRegKey = Microsoft.Win32.Registry.CurrentUser.OpenSubKey("Software\Example Vendor\FiLO XP\Contacts", True)
             Else                                ' Registry Key Exists
                 ' Set the Window state first

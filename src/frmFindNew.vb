@@ -44,7 +44,7 @@ Public Class frmFindNew
                 objRegKey = Microsoft.Win32.Registry.CurrentUser.OpenSubKey _
                             ("Software\Melvivik Systems\FiLO XP\CatalogueSearch", True)
                 If objRegKey Is Nothing Then
-                    Microsoft.Win32.Registry.CurrentUser.CreateSubKey("Software\Melvivik Systems\FiLO XP\CatalogueSearch")
+                    Microsoft.Win32.Registry.CurrentUser.CreateSubKey("Software\Melvivik Systems\FiLO XP\CatalogueSearch").Close()
                 End If
 
                 ' The three search histories go under separate keys, as Item0, Item1 and so on
@@ -64,7 +64,7 @@ Public Class frmFindNew
                 objRegKey = Microsoft.Win32.Registry.CurrentUser.OpenSubKey _
                             ("Software\Melvivik Systems\FiLO XP\AddressSearch", True)
                 If objRegKey Is Nothing Then
-                    Microsoft.Win32.Registry.CurrentUser.CreateSubKey("Software\Melvivik Systems\FiLO XP\AddressSearch")
+                    Microsoft.Win32.Registry.CurrentUser.CreateSubKey("Software\Melvivik Systems\FiLO XP\AddressSearch").Close()
                 End If
 
                 If cmbFind_0.Items.Count > 0 Then
@@ -82,7 +82,7 @@ Public Class frmFindNew
                 objRegKey = Microsoft.Win32.Registry.CurrentUser.OpenSubKey _
                             ("Software\Melvivik Systems\FiLO XP\NotesSearch", True)
                 If objRegKey Is Nothing Then
-                    Microsoft.Win32.Registry.CurrentUser.CreateSubKey("Software\Melvivik Systems\FiLO XP\NotesSearch")
+                    Microsoft.Win32.Registry.CurrentUser.CreateSubKey("Software\Melvivik Systems\FiLO XP\NotesSearch").Close()
                 End If
 
                 If cmbFind_1.Items.Count > 0 Then
@@ -189,7 +189,7 @@ Public Class frmFindNew
             If objRegKey Is Nothing Then
                 ' A new key has no values yet, so there is nothing to load. Exit Sub still runs
                 ' the Finally block, which closes the reopened key.
-                Microsoft.Win32.Registry.CurrentUser.CreateSubKey("Software\Melvivik Systems\FiLO XP\CatalogueSearch")
+                Microsoft.Win32.Registry.CurrentUser.CreateSubKey("Software\Melvivik Systems\FiLO XP\CatalogueSearch").Close()
                 objRegKey = Microsoft.Win32.Registry.CurrentUser.OpenSubKey _
                         ("Software\Melvivik Systems\FiLO XP\CatalogueSearch", True)
                 intItemCount = 0
@@ -237,7 +237,7 @@ Public Class frmFindNew
             objRegKey = Microsoft.Win32.Registry.CurrentUser.OpenSubKey _
                         ("Software\Melvivik Systems\FiLO XP\AddressSearch", True)
             If objRegKey Is Nothing Then
-                Microsoft.Win32.Registry.CurrentUser.CreateSubKey("Software\Melvivik Systems\FiLO XP\AddressSearch")
+                Microsoft.Win32.Registry.CurrentUser.CreateSubKey("Software\Melvivik Systems\FiLO XP\AddressSearch").Close()
                 objRegKey = Microsoft.Win32.Registry.CurrentUser.OpenSubKey _
                         ("Software\Melvivik Systems\FiLO XP\AddressSearch", True)
                 intItemCount = 0
@@ -282,7 +282,7 @@ Public Class frmFindNew
             If objRegKey Is Nothing Then
                 ' Unlike the other two readers, this branch does not exit. It falls through to the
                 ' Close below, and the Finally block closes the key again.
-                Microsoft.Win32.Registry.CurrentUser.CreateSubKey("Software\Melvivik Systems\FiLO XP\NotesSearch")
+                Microsoft.Win32.Registry.CurrentUser.CreateSubKey("Software\Melvivik Systems\FiLO XP\NotesSearch").Close()
                 objRegKey = Microsoft.Win32.Registry.CurrentUser.OpenSubKey _
                         ("Software\Melvivik Systems\FiLO XP\NotesSearch", True)
                 intItemCount = 0

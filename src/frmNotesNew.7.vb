@@ -712,7 +712,7 @@ Partial Public Class frmNotesNew
             '----------------------------------------------------------
             objSubKey = Registry.CurrentUser.OpenSubKey("Software\Melvivik Systems\FiLO XP\Notes", True)
             If objSubKey Is Nothing Then
-                Registry.CurrentUser.CreateSubKey("Software\Melvivik Systems\FiLO XP\Notes")
+                Registry.CurrentUser.CreateSubKey("Software\Melvivik Systems\FiLO XP\Notes").Close()
                 objSubKey = Registry.CurrentUser.OpenSubKey("Software\Melvivik Systems\FiLO XP\Notes", True)
             End If
 
