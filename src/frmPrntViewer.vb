@@ -58,6 +58,7 @@ Public Class frmPrntViewer
             m_frmMainForm.Bounds = Me.Bounds
         End If
         m_frmMainForm.Show()
+        MyBase.OnClosed(e)
     End Sub
 
     Private Sub tbrMain_ButtonClick(ByVal sender As Object, ByVal e As System.Windows.Forms.ToolBarButtonClickEventArgs) Handles tbrMain.ButtonClick
