@@ -47,6 +47,24 @@ Public Class DataTests
         End Try
     End Sub
 
+    ''' <summary>A data file not found at start is picked in Options, and the password asked after.</summary>
+    <Fact>
+    Public Sub StartUpWithAMovedDataFileAsksForItThenForThePassword()
+        Dim strFile As String = NewDatabase()
+        Query("INSERT INTO IntSetting (Name, Value, Extra) VALUES ('Password', 'SECRET', 'YES')")
+        gobjSettings.DataPath = strFile & ".old"
+        Try
+            Assert.True(StartupTests.Start(Function(f)
+                                               If TypeOf f Is frmOptionsNew Then CType(f, frmOptionsNew).txtPath.Text = strFile
+                                               If TypeOf f Is frmPasswordNew Then CType(f, frmPasswordNew).txtPassword.Text = "secret"
+                                               Return Press(f, "OK") OrElse Press(f, "Save")
+                                           End Function))
+        Finally
+            gstrSysPassword = Nothing
+            gobjSettings.AskPasswordAtStartUp = False
+        End Try
+    End Sub
+
     <Fact>
     Public Sub ContactNameWithQuoteAndBarIsSavedAndReadBackUnchanged()
         Dim frmMain As frmMainNew = OpenMainWindow()
@@ -90,6 +108,9 @@ Public Class DataTests
             Query("INSERT INTO IntGroupItem (MeID, GroupID, ItemName, Position) VALUES (3, 2, 'Diary', 2)")
             Query("INSERT INTO [References] (Title, Date, IntGroupID) VALUES ('Dated', '2026-04-03 00:00:00', 2)")
             Query("INSERT INTO [References] (Title, IntGroupID) VALUES ('Undated', 2)")
+            ' Notes longer than a Short can count are copied whole.
+            Dim strLong As String = New String("x"c, 40000) & "'s end"
+            Query("UPDATE [References] SET MoreNotes = ? WHERE Title = 'Undated'", strLong)
             Dim frmMain As New frmMainNew
             frmMain.Show()
             frmMain.ButtonBar1.SelectedItem = frmMain.ButtonBar1.Groups("NOTGRP2").Items(0)
@@ -104,6 +125,7 @@ Public Class DataTests
             Assert.Equal({"Dated", "Undated"}, copies.Rows.Cast(Of DataRow).Select(Function(r) r("Title")).ToArray())
             Assert.Equal(New Date(2026, 4, 3), copies.Rows(0)("Date"))
             Assert.Equal(DBNull.Value, copies.Rows(1)("Date"))
+            Assert.Equal(strLong, Query("SELECT MoreNotes FROM [References] WHERE IntGroupID = 3 AND Title = 'Undated'").Rows(0)(0))
             frmMain.Close()
         Finally
             Thread.CurrentThread.CurrentCulture = culture

@@ -117,6 +117,19 @@ Public Class OrganizerTests
         Assert.Equal(slot.End, CDate(rows.Rows(0)("EndDate")))
         Assert.Equal(gintUserID, CInt(rows.Rows(0)("OwnerID")))
         Assert.Equal(3, view.Schedule.Appointments.Count)
+
+        ' Typed in place on a free slot, it is saved as its own row, which a delete then finds.
+        MouseDownOn(view.Schedule, MouseButtons.Left, 100, 300)
+        Raise(view.Schedule, "OnKeyPress", New KeyPressEventArgs("L"c))
+        Dim editor As TextBox = view.Schedule.Controls.OfType(Of TextBox)().Single()
+        editor.Text = "Lunch"
+        Answering(Function(f) Press(f, "OK"), Sub()
+                                                  Raise(editor, "OnKeyDown", New KeyEventArgs(Keys.Enter))
+                                                  Application.DoEvents()
+                                              End Sub)
+        Assert.Equal(1, Query("SELECT * FROM Organizer WHERE Subject = 'Lunch'").Rows.Count)
+        Answering(Function(f) Press(f, "Yes"), Sub() SideBar(view, "Delete"))
+        Assert.Equal(0, Query("SELECT * FROM Organizer WHERE Subject = 'Lunch'").Rows.Count)
         frmMain.Close()
     End Sub
 

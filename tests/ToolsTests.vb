@@ -26,6 +26,14 @@ Public Class ToolsTests
         Dim frmNote As frmNotesNew = Application.OpenForms.OfType(Of frmNotesNew)().Single()
         Assert.Equal(2L, CLng(frmMain.GridEX1.GetValue(frmMain.GridEX1.RootTable.Columns("MeID"))))
         frmNote.Close()
+
+        ' Past eight terms, the oldest gives way, and the terms of this session stay.
+        Dim terms As String() = {"a", "n", "g", "d", "e", "r", "l", "an", "pla"}
+        For Each strTerm As String In terms
+            frmFind.cmbFind_1.Text = strTerm
+            frmFind.cmdFindNext.PerformClick()
+        Next
+        Assert.Equal(terms.Reverse(), frmFind.cmbFind_1.Items.Cast(Of String))
         frmFind.Close()
         frmMain.Close()
     End Sub
@@ -102,7 +110,8 @@ Public Class ToolsTests
         IO.File.WriteAllText(IO.Path.Combine(strFolder, "site.url"), "[InternetShortcut]" & vbCrLf & "URL=http://example.org/" & vbCrLf)
         Dim intStage As Integer
         Dim strTitle As String = ""
-        Dim seen As List(Of String) = Answering(Function(f)
+        Dim seen As List(Of String) = Nothing
+        Dim strOpened As String = Opened(Sub() seen = Answering(Function(f)
                                                     If TypeOf f Is frmCatalogueNew Then
                                                         Dim frmScan As frmCatalogueNew = f
                                                         Select Case intStage
@@ -122,6 +131,11 @@ Public Class ToolsTests
                                                                     Press(f, "Save")
                                                                 End If
                                                             Case 6
+                                                                ' A scanned link opens the address it holds.
+                                                                intStage = 7
+                                                                Dim nodeLink As TreeNode = frmScan.TView.Nodes(0).Nodes.Cast(Of TreeNode).Single(Function(n) n.Text = "site.url")
+                                                                frmScan.BeginInvoke(New MethodInvoker(Sub() frmScan.TView.SelectedNode = nodeLink))
+                                                            Case 7
                                                                 Return Press(f, "Close")
                                                         End Select
                                                         Return False
@@ -149,8 +163,9 @@ Public Class ToolsTests
                                                         Return False
                                                     End If
                                                     Return Press(f, "OK")
-                                                End Function, Sub() frmMain.mnuScan.PerformClick())
+                                                End Function, Sub() frmMain.mnuScan.PerformClick()))
 
+        Assert.Equal("http://example.org/", strOpened)
         Assert.Equal("Holiday", strTitle)
         Dim rowContact As DataRow = Query("SELECT * FROM Addresses").Rows(0)
         Assert.Equal(1L, rowContact("IntGroupID"))
@@ -189,6 +204,8 @@ Public Class ToolsTests
         Assert.Equal("Day 1|list.txt", strShown)
         Assert.Equal("/data/Holiday/Day 1/sea.jpg", strOpened)
         Assert.Contains(vbTab & "sea.jpg", strExported)
+        ' The first row, the base path, is no entry of the listing.
+        Assert.EndsWith(vbNewLine & vbNewLine & "Day 1" & vbNewLine & vbTab & "sea.jpg" & vbNewLine & "list.txt" & vbNewLine, strExported)
         Assert.Contains(seen, Function(s) s.Contains("has been deleted"))
         Assert.Equal(0, Query("SELECT * FROM IntCat_Contacts").Rows.Count)
         frmMain.Close()
@@ -229,6 +246,15 @@ Public Class ToolsTests
         frmEmail.IntGroupItemID = 1
         frmEmail.Show()
         Assert.Equal({"Bob"}, frmEmail.chkLstNames.CheckedItems.Cast(Of NamedObject).Select(Function(o) o.Name))
+        frmEmail.Dispose()
+
+        ' A member who shares a name with another contact is ticked as well.
+        Query("INSERT INTO Addresses (Name, Email, IntGroupID) VALUES ('Bob', 'bob@z.org', 1)")
+        Query("INSERT INTO GroupEmail_Contacts (IntGroupItemID, ContactsID) VALUES (1, 3)")
+        frmEmail = New frmGroupEmail
+        frmEmail.IntGroupItemID = 1
+        frmEmail.Show()
+        Assert.Equal({"bob@y.org", "bob@z.org"}, frmEmail.chkLstNames.CheckedItems.Cast(Of NamedObject).Select(Function(o) o.ValueTwo))
 
         frmEmail.btnDeSelectAll.PerformClick()
         Dim seen As List(Of String) = Answering(Function(f) Press(f, "OK"), Sub() frmEmail.btnSendEmail.PerformClick())
