@@ -176,7 +176,6 @@ Partial Public Class frmMainNew
             Exit Sub
         End If
 
-        'Bug 149
         If mblnCurrentViewIsOrganizer = True Then
             ' In the organizer view, deletion is always cancelled before any prompt or database
             ' work.
@@ -490,7 +489,6 @@ Partial Public Class frmMainNew
                 objMenuItem.Enabled = False
             Next
 
-            'Bug 149
         ElseIf ToolBar.Buttons(0).Enabled = False Then
 
             For Each objMenuItem In Me.CMenuGridEX.MenuItems()

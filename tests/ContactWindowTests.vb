@@ -379,7 +379,7 @@ Public Class ContactWindowTests
         frmMain.Close()
     End Sub
 
-    ''' <summary>Issue 8: the dial drop-downs of the main window and of the contact, and the call logged.</summary>
+    ''' <summary>The dial drop-downs of the main window and of the contact, and the call logged.</summary>
     <Fact>
     Public Sub DialFromTheMainWindowAndFromAContactLogsTheCall()
         Dim frmMain As frmMainNew = OpenBook()
