@@ -213,27 +213,21 @@ Public Class frmSaveCatalogueNew
                     cmdCancel.Enabled = True
                     Cursor.Current = Cursors.Default
 
+                    Dim lstrDeletes() As String
                     If mblnNotesItem Then
-                        lstrSQL = "DELETE * FROM [IntCatLink_Notes] WHERE [ParentID] BETWEEN ? AND ?"
+                        lstrDeletes = New String() {"DELETE * FROM [IntCatLink_Notes] WHERE [ParentID] BETWEEN ? AND ?", _
+                                                    "DELETE * FROM [IntCat_Notes] WHERE [MeID] BETWEEN ? AND ?"}
                     Else
-                        lstrSQL = "DELETE * FROM [IntCatLink_Contacts] WHERE [ParentID] BETWEEN ? AND ?"
+                        lstrDeletes = New String() {"DELETE * FROM [IntCatLink_Contacts] WHERE [ParentID] BETWEEN ? AND ?", _
+                                                    "DELETE * FROM [IntCat_Contacts] WHERE [MeID] BETWEEN ? AND ?"}
                     End If
-                    lcmdIntCatCommand = New OleDb.OleDbCommand(lstrSQL, mconLocal)
-                    lcmdIntCatCommand.Parameters.Add(New OleDb.OleDbParameter("@First", lintNewRecID))
-                    lcmdIntCatCommand.Parameters.Add(New OleDb.OleDbParameter("@Last", mlngBaseIntCatRecID))
-                    lcmdIntCatCommand.ExecuteNonQuery()
-                    lcmdIntCatCommand.Dispose()
-
-                    If mblnNotesItem Then
-                        lstrSQL = "DELETE * FROM [IntCat_Notes] WHERE [MeID] BETWEEN ? AND ?"
-                    Else
-                        lstrSQL = "DELETE * FROM [IntCat_Contacts] WHERE [MeID] BETWEEN ? AND ?"
-                    End If
-                    lcmdIntCatCommand = New OleDb.OleDbCommand(lstrSQL, mconLocal)
-                    lcmdIntCatCommand.Parameters.Add(New OleDb.OleDbParameter("@First", lintNewRecID))
-                    lcmdIntCatCommand.Parameters.Add(New OleDb.OleDbParameter("@Last", mlngBaseIntCatRecID))
-                    lcmdIntCatCommand.ExecuteNonQuery()
-                    lcmdIntCatCommand.Dispose()
+                    For Each lstrSQL In lstrDeletes
+                        lcmdIntCatCommand = New OleDb.OleDbCommand(lstrSQL, mconLocal)
+                        lcmdIntCatCommand.Parameters.Add(New OleDb.OleDbParameter("@First", lintNewRecID))
+                        lcmdIntCatCommand.Parameters.Add(New OleDb.OleDbParameter("@Last", mlngBaseIntCatRecID))
+                        lcmdIntCatCommand.ExecuteNonQuery()
+                        lcmdIntCatCommand.Dispose()
+                    Next
 
                     If Not mblnSilentRun Then
                         If mblnNotesItem Then
