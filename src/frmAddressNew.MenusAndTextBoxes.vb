@@ -267,10 +267,11 @@ Partial Public Class frmAddressNew
             If txtNotes.SelectedText.Length = 0 Then Exit Sub
 
             ' mblnFormLoaded stops the selections made during loading from applying a font, and
-            ' mRTFMouseDown suppresses it while set. Both combos must have text because the font
-            ' is rebuilt from both.
+            ' mRTFMouseDown suppresses it while set, as mblnShowingSelectionFont does for the
+            ' selection's own font shown by txtNotes_SelectionChanged. Both combos must have text
+            ' because the font is rebuilt from both.
             If (mblnFormLoaded = True) And _
-                                   (mRTFMouseDown = False) AndAlso _
+                                   (mRTFMouseDown = False) AndAlso (mblnShowingSelectionFont = False) AndAlso _
                                    ((Me.cmbFont.Text <> vbNullString) And _
                                          (cmbSize.Text <> vbNullString)) Then
 
@@ -291,7 +292,7 @@ Partial Public Class frmAddressNew
         Try
             If txtNotes.SelectedText.Length = 0 Then Exit Sub
             If (mblnFormLoaded = True) And _
-                                   (mRTFMouseDown = False) AndAlso _
+                                   (mRTFMouseDown = False) AndAlso (mblnShowingSelectionFont = False) AndAlso _
                                    ((Me.cmbFont.Text <> vbNullString) And _
                                          (Me.cmbSize.Text <> vbNullString)) Then
 
@@ -412,11 +413,12 @@ Partial Public Class frmAddressNew
             HandleException(exp, True)
         End Try
 
-        ' Setting SelectedIndex here raises the combos' SelectedIndexChanged. Those handlers
-        ' reapply the font only when text is selected and mRTFMouseDown is False. FindString
-        ' matches the start of an item, so a size of 10.5 finds nothing and is written into the
-        ' combo text instead.
+        ' Setting SelectedIndex here raises the combos' SelectedIndexChanged. While
+        ' mblnShowingSelectionFont is set, those handlers leave the selection's font as it is.
+        ' FindString matches the start of an item, so a size of 10.5 finds nothing and is written
+        ' into the combo text instead.
         Try
+            mblnShowingSelectionFont = True
             'Change point sizes.
             int32Index = Me.cmbSize.FindString(Me.txtNotes.SelectionFont.Size)
 
@@ -439,6 +441,7 @@ Partial Public Class frmAddressNew
         Catch exp As Exception
             HandleException(exp, True)
         End Try
+        mblnShowingSelectionFont = False
     End Sub
 
 

@@ -110,6 +110,7 @@ Partial Public Class frmAddressNew
 
     Private mblnFormLoaded As Boolean
     Private mRTFMouseDown As Boolean
+    Private mblnShowingSelectionFont As Boolean
 
 
     'Form components

@@ -190,8 +190,11 @@ Public Class frmAppointment
         Dim rdr As OleDb.OleDbDataReader
         Dim ts As TimeSpan
         Dim d, f As Date
+        Dim blnFormLoaded As Boolean = mblnFormLoaded
         Try
             Dim strSQL As String
+            ' The loaded values are not edits, so the change handlers ignore them, as during Load.
+            mblnFormLoaded = False
             m_intMeID = MeId
             strSQL = "SELECT * FROM Organizer WHERE MeID = " & MeId
             con.Open()
@@ -210,8 +213,7 @@ Public Class frmAppointment
                     calEndTime.Value = d
                 End If
                 If IsDBNull(rdr("HighPriority")) = False Then
-                    ' Only "High" is set here. Otherwise the selection stays as it was.
-                    If CBool(rdr("HighPriority")) = True Then cboPriority.SelectedIndex = 1
+                    cboPriority.SelectedIndex = IIf(CBool(rdr("HighPriority")), 1, 0)
                 End If
                 ' Status is stored as the index into cboStatus's item list, so the item order must
                 ' not change.
@@ -230,7 +232,7 @@ Public Class frmAppointment
                     cboReminder.Tag = ts
                     cboReminder.SelectedValue = CStr(ts.Days) & ", " & CStr(ts.Hours) & ", " & CStr(ts.Minutes) & ", " & CStr(ts.Seconds)
                 End If
-                If IsDBNull(rdr("Notes")) = False Then txtNotes.Text = rdr("Notes")
+                txtNotes.Text = rdr("Notes") & ""
             End While
             Me.Text = txtSubject.Text & " - Appointment"
         Catch ex As Exception
@@ -243,6 +245,7 @@ Public Class frmAppointment
                     con.Close()
                 End If
             End If
+            mblnFormLoaded = blnFormLoaded
         End Try
     End Sub
     Private Function SaveRecord() As Boolean
@@ -318,6 +321,7 @@ Public Class frmAppointment
                     Else
                         .Reminder.Enabled = True
                         .ImageIndex1 = 0
+                        .Reminder.ReminderInterval = ts
                     End If
                     .Text = Trim(txtSubject.Text)
                     .StartTime = GetCompleteStartDate()

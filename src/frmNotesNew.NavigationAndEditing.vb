@@ -140,9 +140,9 @@ Partial Public Class frmNotesNew
             If txtNotes.SelectedText.Length = 0 Then Exit Sub
 
             ' txtNotes_SelectionChanged sets both combos to mirror the font at the caret, which
-            ' raises this event again. While the mouse is held in txtNotes, that echo must not be
-            ' written back onto the selection.
-            If mblnFormLoaded = True And mRTFMouseDown = False Then
+            ' raises this event again. That echo, and any change while the mouse is held in
+            ' txtNotes, must not be written back onto the selection.
+            If mblnFormLoaded = True And mRTFMouseDown = False And mblnShowingSelectionFont = False Then
                 If cmbFont.Text <> "" And cmbSize.Text <> "" Then
                     ' New Font(name, size) has regular style, so bold, italic, underline or
                     ' strikeout on the selection is not carried into the new font. CInt rounds
@@ -164,7 +164,7 @@ Partial Public Class frmNotesNew
 
             If txtNotes.SelectedText.Length = 0 Then Exit Sub
 
-            If mblnFormLoaded = True And mRTFMouseDown = False Then
+            If mblnFormLoaded = True And mRTFMouseDown = False And mblnShowingSelectionFont = False Then
                 If cmbFont.Text <> "" And cmbSize.Text <> "" Then
                     ' Same guards and the same font rules as the font combo handler.
                     txtNotes.SelectionFont = New Font(cmbFont.Text, CInt(cmbSize.Text))
@@ -351,6 +351,7 @@ Partial Public Class frmNotesNew
             ' FindString returns the first item that starts with the given text, ignoring case. A
             ' 10.5 pt selection starts no item, so the size is shown as typed text with no list
             ' selection.
+            mblnShowingSelectionFont = True
             TempIndex = cmbSize.FindString(txtNotes.SelectionFont.Size)
             If TempIndex = -1 Then
                 cmbSize.Text = txtNotes.SelectionFont.Size
@@ -366,6 +367,7 @@ Partial Public Class frmNotesNew
         Catch ex As Exception
             HandleException(ex, True)
         End Try
+        mblnShowingSelectionFont = False
     End Sub
 
 #Region "ReMapped controls"

@@ -97,6 +97,7 @@ Partial Public Class frmNotesNew
     Private mblnFormLoaded As Boolean
     Private mblnDoNotFireTextChange As Boolean
     Private mRTFMouseDown As Boolean
+    Private mblnShowingSelectionFont As Boolean
 
     ''' <summary>
     ''' Both are Nothing until assigned, so any use needs a Nothing check first.

@@ -264,6 +264,7 @@ Public Class frmSubContacts
         btnClose.Text = "Close"
         Me.CancelButton = btnClose
         mstrState = ""
+        mblnNewRecord = False
         bChangedByUser = False
         lstNames.Enabled = True
     End Sub
@@ -297,6 +298,8 @@ Public Class frmSubContacts
         'purpose: to save the edited (updated) record or new record.
         If SaveRecord(mblnNewRecord) = False Then
             MsgBox("The record could not be saved. Please try again later.", MsgBoxStyle.Exclamation)
+            ' The fields stay in edit mode for another try.
+            Exit Sub
         Else
             LoadUp(mlngParentRecordID, "")
             ' The search text is built exactly like a LoadUp item, so the new or updated row is
@@ -374,9 +377,10 @@ Public Class frmSubContacts
     Private Sub btnClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnClose.Click
         ' Close has DialogResult set to Cancel, so a click would close the dialog. EnableButtons
         ' clears the edit state first, so mblnDoNotClose is what keeps the form open. The Closing
-        ' handler then resets the flag.
+        ' handler then resets the flag. The selected address is read again over the cancelled text.
         If btnClose.Text = "Cancel" Then
             EnableButtons()
+            If lstNames.SelectedIndex >= 0 Then lstNames_SelectedIndexChanged(lstNames, EventArgs.Empty)
             mblnDoNotClose = True
         Else
             Me.Close()

@@ -301,6 +301,14 @@ Public Class ContactWindowTests
         Assert.True(frmContact.txtNotes.SelectionFont.Bold)
         frmContact.txtNotes.Select(5, 5)
         Assert.False(frmContact.txtNotes.SelectionFont.Bold)
+        ' A selection grown from the keyboard over larger bold text leaves it so, and unedited.
+        frmContact.txtNotes.Select(5, 5)
+        frmContact.txtNotes.SelectionFont = New Drawing.Font(frmContact.txtNotes.SelectionFont.FontFamily, 14, Drawing.FontStyle.Bold)
+        frmContact.txtNotes.Focus()
+        frmContact.txtNotes.Select(5, 0)
+        ShiftRight(frmContact.txtNotes)
+        Assert.Contains("\fs28\b Hello", frmContact.txtNotes.Rtf)
+        Assert.Null(frmContact.State)
         frmContact.Close()
         frmMain.Close()
     End Sub
@@ -461,6 +469,21 @@ Public Class ContactWindowTests
         TypeInto(frmSub.txtDial_2, "999")
         frmSub.btnSave.PerformClick()
         Assert.Equal("Home 999,Office 1", String.Join(",", Query("SELECT Name, PhoneWork1 FROM MoreAddresses ORDER BY Name").Rows.Cast(Of DataRow).Select(Function(r) r(0) & " " & r(1))))
+
+        ' A cancelled add shows the selected address again, and its next save still updates it.
+        frmSub.btnAdd.PerformClick()
+        TypeInto(frmSub.txtName, "Cottage")
+        frmSub.btnClose.PerformClick()
+        Assert.Equal("Home", frmSub.txtName.Text)
+        TypeInto(frmSub.txtDial_2, "777")
+        frmSub.btnSave.PerformClick()
+        Assert.Equal("Home 777,Office 1", String.Join(",", Query("SELECT Name, PhoneWork1 FROM MoreAddresses ORDER BY Name").Rows.Cast(Of DataRow).Select(Function(r) r(0) & " " & r(1))))
+
+        ' An add that cannot be saved without a title stays open for it.
+        frmSub.btnAdd.PerformClick()
+        Answering(Function(f) Press(f, "OK"), Sub() frmSub.btnSave.PerformClick())
+        Assert.True(frmSub.btnSave.Enabled)
+        frmSub.btnClose.PerformClick()
         frmSub.Close()
         frmContact.Close()
         frmMain.Close()

@@ -137,6 +137,8 @@ Public Class OrganizerTests
     Public Sub OpenAndEditAppointmentWithTheHourSelector()
         NewDatabase()
         AddRow("Dentist", Today.AddHours(9))
+        AddRow("Surgery", Today.AddDays(1).AddHours(10))
+        Query("UPDATE Organizer SET HighPriority = 1, Notes = 'Fast' WHERE Subject = 'Surgery'")
         Dim frmMain As frmMainNew = ShowMainWindow()
         Dim view As OrganizerView = ShowOrganizer(frmMain)
 
@@ -144,6 +146,28 @@ Public Class OrganizerTests
         MouseDownOn(view.Schedule, MouseButtons.Left, 100, 25)
         Raise(view.Schedule, "OnDoubleClick", EventArgs.Empty)
         Dim frm As frmAppointment = OpenForm(Of frmAppointment)()
+        Assert.Equal("Dentist", frm.txtSubject.Text)
+
+        ' Down and Up show each appointment's own priority and notes, which are not edits.
+        ToolBarClick(frm.tbrMain, "Down")
+        Assert.True(WaitFor(Function() frm.txtSubject.Text = "Surgery", 5))
+        Assert.Equal({"1", "Fast"}, {CStr(frm.cboPriority.SelectedIndex), frm.txtNotes.Text})
+        ToolBarClick(frm.tbrMain, "Up")
+        Assert.True(WaitFor(Function() frm.txtSubject.Text = "Dentist", 5))
+        Assert.Equal({"0", ""}, {CStr(frm.cboPriority.SelectedIndex), frm.txtNotes.Text})
+        Assert.True(frm.tbrMain.Buttons.Cast(Of ToolBarButton)().First(Function(b) CStr(b.Tag) = "Down").Enabled)
+
+        ' A reminder set on a saved appointment is the one its schedule item keeps.
+        ToolBarClick(frm.tbrMain, "Down")
+        Assert.True(WaitFor(Function() frm.txtSubject.Text = "Surgery", 5))
+        frm.cboReminder.SelectedIndex = 6
+        ToolBarClick(frm.tbrMain, "SaveClose")
+        Assert.True(WaitFor(Function() frm.IsDisposed, 5))
+        Assert.Equal(Today.AddDays(1).AddHours(9.5), view.Schedule.Appointments(1).Reminder.GetReminderDateTime())
+
+        MouseDownOn(view.Schedule, MouseButtons.Left, 100, 25)
+        Raise(view.Schedule, "OnDoubleClick", EventArgs.Empty)
+        frm = OpenForm(Of frmAppointment)()
         Assert.Equal("Dentist", frm.txtSubject.Text)
 
         ' A typed note marks the appointment edited, so moving to another one is held back.

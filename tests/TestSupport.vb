@@ -95,6 +95,17 @@ Module TestSupport
         Next
     End Sub
 
+    ''' <summary>Grows the selection of the focused box by two characters with Shift+Right from the keyboard (xdotool).</summary>
+    Sub ShiftRight(ByVal box As TextBoxBase)
+        Process.Start("xdotool", "key --window " & box.Handle.ToInt64() & " shift+Right shift+Right").WaitForExit()
+        For i As Integer = 1 To 50
+            Application.DoEvents()
+            If box.SelectionLength = 2 Then Exit Sub
+            Threading.Thread.Sleep(20)
+        Next
+        Throw New TimeoutException("Shift+Right")
+    End Sub
+
     ''' <summary>Every control inside parent, at any depth.</summary>
     Function AllControls(ByVal parent As Control) As IEnumerable(Of Control)
         Return parent.Controls.Cast(Of Control).SelectMany(Function(c) {c}.Concat(AllControls(c)))
