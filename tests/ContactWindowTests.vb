@@ -302,11 +302,7 @@ Public Class ContactWindowTests
         frmContact.txtNotes.Select(5, 5)
         Assert.False(frmContact.txtNotes.SelectionFont.Bold)
         ' A selection grown from the keyboard over larger bold text leaves it so, and unedited.
-        frmContact.txtNotes.Select(5, 5)
-        frmContact.txtNotes.SelectionFont = New Drawing.Font(frmContact.txtNotes.SelectionFont.FontFamily, 14, Drawing.FontStyle.Bold)
-        frmContact.txtNotes.Focus()
-        frmContact.txtNotes.Select(5, 0)
-        ShiftRight(frmContact.txtNotes)
+        ShiftRightOverLargerBoldText(frmContact.txtNotes, 5)
         Assert.Contains("\fs28\b Hello", frmContact.txtNotes.Rtf)
         Assert.Null(frmContact.State)
         frmContact.Close()

@@ -98,11 +98,7 @@ Public Class NoteWindowTests
         frmNote.txtNotes.Select(6, 5)
         Assert.False(frmNote.txtNotes.SelectionFont.Bold)
         ' A selection grown from the keyboard over larger bold text leaves it so, and unedited.
-        frmNote.txtNotes.Select(6, 5)
-        frmNote.txtNotes.SelectionFont = New Drawing.Font(frmNote.txtNotes.SelectionFont.FontFamily, 14, Drawing.FontStyle.Bold)
-        frmNote.txtNotes.Focus()
-        frmNote.txtNotes.Select(6, 0)
-        ShiftRight(frmNote.txtNotes)
+        ShiftRightOverLargerBoldText(frmNote.txtNotes, 6)
         Assert.Contains("\fs28\b world", frmNote.txtNotes.Rtf)
         Assert.Null(frmNote.State)
         frmNote.Close()

@@ -95,8 +95,15 @@ Module TestSupport
         Next
     End Sub
 
-    ''' <summary>Grows the selection of the focused box by two characters with Shift+Right from the keyboard (xdotool).</summary>
-    Sub ShiftRight(ByVal box As TextBoxBase)
+    ''' <summary>
+    ''' Makes the five characters from start bold 14-point, puts the caret before them, and grows
+    ''' the selection over two of them with Shift+Right from the keyboard (xdotool).
+    ''' </summary>
+    Sub ShiftRightOverLargerBoldText(ByVal box As RichTextBox, ByVal start As Integer)
+        box.Select(start, 5)
+        box.SelectionFont = New Drawing.Font(box.SelectionFont.FontFamily, 14, Drawing.FontStyle.Bold)
+        box.Focus()
+        box.Select(start, 0)
         Process.Start("xdotool", "key --window " & box.Handle.ToInt64() & " shift+Right shift+Right").WaitForExit()
         For i As Integer = 1 To 50
             Application.DoEvents()
